@@ -359,6 +359,9 @@ Public Class InputDT
             ' A failed check cancels validation, so focus stays in the field.
             If Not dt.WoordTest(tek, m_def_TekstIngave, txt.MaxLength) Then
                 eventArgs.Cancel = True
+                ' Under Mono the form is left holding the text box itself as its active control;
+                ' selecting it again makes the next Tab leave the field as it should.
+                If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf txt.Select))
             End If
             ' Trailing spaces are trimmed even when validation was cancelled.
             txt.Text = RTrim(tek)
@@ -429,6 +432,20 @@ Public Class InputDT
         End If
         ' Cleared on every entry so that one click affects only the entry that follows it.
         FocusViaMuis = False
+    End Sub
+
+    ''' <summary>
+    ''' As .NET does: the text box is selected only when the form really made this field active.
+    ''' Mono selects it even when another field's failed check kept the focus, which leaves the
+    ''' form pointing at the wrong field (the next Tab then throws and ends the program).
+    ''' </summary>
+    Protected Overrides Sub [Select](ByVal directed As Boolean, ByVal forward As Boolean)
+        Dim Houder As IContainerControl = If(Parent Is Nothing, Nothing, Parent.GetContainerControl())
+        If Houder IsNot Nothing Then
+            Houder.ActiveControl = Me
+            If Houder.ActiveControl IsNot Me Then Exit Sub
+        End If
+        If directed Then SelectNextControl(Nothing, forward, True, True, False)
     End Sub
 
     Private Sub txt_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txt.MouseClick

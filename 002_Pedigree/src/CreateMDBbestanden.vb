@@ -939,7 +939,9 @@ Module CreateMDBbestanden
         lRecord.Fields("telefoon").Value = "000/00.00.00"
         lRecord.Fields("nationaalnummer").Value = ""
         lRecord.Fields("emailadres").Value = "info@voorbeeld.example"
-        lRecord.Fields("licentie").Value = "LICENTIE_PLACEHOLDER"
+        ' Empty: FrmParamet's licence field takes digits only, and a stored value that fails that
+        ' check keeps Einde from closing the form.
+        lRecord.Fields("licentie").Value = ""
         lRecord.Fields("taal").Value = "O"
         lRecord.Fields("versie").Value = "6"
 

@@ -66,7 +66,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpNaam, "inpNaam")
         Me.inpNaam.KeyEnterRaise = True
         Me.inpNaam.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpNaam.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpNaam.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNaam.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpNaam.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpNaam.LabelNaam = "Naam       :"
@@ -74,7 +74,7 @@ Partial Class FrmAdressen
         Me.inpNaam.Tekst = ""
         Me.inpNaam.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpNaam.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpNaam.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpNaam.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpNaam.TekstEditColor = System.Drawing.Color.Black
         Me.inpNaam.TekstEnabled = True
         Me.inpNaam.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -184,7 +184,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpNationaalnummer, "inpNationaalnummer")
         Me.inpNationaalnummer.KeyEnterRaise = True
         Me.inpNationaalnummer.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpNationaalnummer.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpNationaalnummer.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNationaalnummer.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpNationaalnummer.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpNationaalnummer.LabelNaam = "Nationaalnummer  :"
@@ -192,7 +192,7 @@ Partial Class FrmAdressen
         Me.inpNationaalnummer.Tekst = ""
         Me.inpNationaalnummer.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpNationaalnummer.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpNationaalnummer.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpNationaalnummer.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpNationaalnummer.TekstEditColor = System.Drawing.Color.Black
         Me.inpNationaalnummer.TekstEnabled = True
         Me.inpNationaalnummer.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -209,7 +209,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpInfo, "inpInfo")
         Me.inpInfo.KeyEnterRaise = True
         Me.inpInfo.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpInfo.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpInfo.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpInfo.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpInfo.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpInfo.LabelNaam = "Info       :"
@@ -217,7 +217,7 @@ Partial Class FrmAdressen
         Me.inpInfo.Tekst = ""
         Me.inpInfo.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpInfo.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpInfo.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpInfo.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpInfo.TekstEditColor = System.Drawing.Color.Black
         Me.inpInfo.TekstEnabled = True
         Me.inpInfo.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -234,7 +234,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpWgs2, "inpWgs2")
         Me.inpWgs2.KeyEnterRaise = True
         Me.inpWgs2.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpWgs2.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpWgs2.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpWgs2.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpWgs2.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpWgs2.LabelNaam = "Wgs 2      :"
@@ -242,7 +242,7 @@ Partial Class FrmAdressen
         Me.inpWgs2.Tekst = ""
         Me.inpWgs2.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpWgs2.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpWgs2.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpWgs2.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpWgs2.TekstEditColor = System.Drawing.Color.Black
         Me.inpWgs2.TekstEnabled = True
         Me.inpWgs2.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -259,7 +259,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpWgs1, "inpWgs1")
         Me.inpWgs1.KeyEnterRaise = True
         Me.inpWgs1.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpWgs1.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpWgs1.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpWgs1.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpWgs1.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpWgs1.LabelNaam = "Wgs 1      :"
@@ -267,7 +267,7 @@ Partial Class FrmAdressen
         Me.inpWgs1.Tekst = ""
         Me.inpWgs1.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpWgs1.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpWgs1.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpWgs1.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpWgs1.TekstEditColor = System.Drawing.Color.Black
         Me.inpWgs1.TekstEnabled = True
         Me.inpWgs1.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -284,7 +284,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpCode, "inpCode")
         Me.inpCode.KeyEnterRaise = True
         Me.inpCode.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpCode.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpCode.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpCode.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpCode.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpCode.LabelNaam = "Code       :"
@@ -292,7 +292,7 @@ Partial Class FrmAdressen
         Me.inpCode.Tekst = ""
         Me.inpCode.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpCode.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpCode.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpCode.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpCode.TekstEditColor = System.Drawing.Color.Black
         Me.inpCode.TekstEnabled = True
         Me.inpCode.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -309,7 +309,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpTelefoon, "inpTelefoon")
         Me.inpTelefoon.KeyEnterRaise = True
         Me.inpTelefoon.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpTelefoon.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpTelefoon.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpTelefoon.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpTelefoon.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpTelefoon.LabelNaam = "Telefoon   :"
@@ -317,7 +317,7 @@ Partial Class FrmAdressen
         Me.inpTelefoon.Tekst = ""
         Me.inpTelefoon.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpTelefoon.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpTelefoon.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpTelefoon.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpTelefoon.TekstEditColor = System.Drawing.Color.Black
         Me.inpTelefoon.TekstEnabled = True
         Me.inpTelefoon.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -354,7 +354,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpGemeente, "inpGemeente")
         Me.inpGemeente.KeyEnterRaise = True
         Me.inpGemeente.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpGemeente.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpGemeente.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpGemeente.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpGemeente.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpGemeente.LabelNaam = "Gemeente :"
@@ -362,7 +362,7 @@ Partial Class FrmAdressen
         Me.inpGemeente.Tekst = ""
         Me.inpGemeente.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpGemeente.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpGemeente.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpGemeente.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpGemeente.TekstEditColor = System.Drawing.Color.Black
         Me.inpGemeente.TekstEnabled = True
         Me.inpGemeente.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -379,7 +379,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpPostcode, "inpPostcode")
         Me.inpPostcode.KeyEnterRaise = True
         Me.inpPostcode.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpPostcode.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpPostcode.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpPostcode.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpPostcode.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpPostcode.LabelNaam = "Postcode   :"
@@ -387,7 +387,7 @@ Partial Class FrmAdressen
         Me.inpPostcode.Tekst = ""
         Me.inpPostcode.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpPostcode.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpPostcode.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpPostcode.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpPostcode.TekstEditColor = System.Drawing.Color.Black
         Me.inpPostcode.TekstEnabled = True
         Me.inpPostcode.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -404,7 +404,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpAdres, "inpAdres")
         Me.inpAdres.KeyEnterRaise = True
         Me.inpAdres.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpAdres.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpAdres.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpAdres.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpAdres.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpAdres.LabelNaam = "Adres      :"
@@ -412,7 +412,7 @@ Partial Class FrmAdressen
         Me.inpAdres.Tekst = ""
         Me.inpAdres.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpAdres.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpAdres.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpAdres.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpAdres.TekstEditColor = System.Drawing.Color.Black
         Me.inpAdres.TekstEnabled = True
         Me.inpAdres.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -429,7 +429,7 @@ Partial Class FrmAdressen
         resources.ApplyResources(Me.inpNummer, "inpNummer")
         Me.inpNummer.KeyEnterRaise = True
         Me.inpNummer.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpNummer.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtWithout
+        Me.inpNummer.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNummer.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpNummer.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpNummer.LabelNaam = "Nummer     :"
@@ -437,7 +437,7 @@ Partial Class FrmAdressen
         Me.inpNummer.Tekst = ""
         Me.inpNummer.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpNummer.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpNummer.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtFixedSingle
+        Me.inpNummer.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpNummer.TekstEditColor = System.Drawing.Color.Black
         Me.inpNummer.TekstEnabled = True
         Me.inpNummer.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

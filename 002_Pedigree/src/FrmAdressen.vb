@@ -452,11 +452,11 @@ Public Class FrmAdressen
     Private Sub btnTabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTabel.Click
         If Me.inpNummer.Tekst.Trim = "" Then Exit Sub
 
-        FrmSnelheidTabel.Start(Me.inpNummer.Tekst)
+        FrmSnelheid.Start(Me.inpNummer.Tekst)
     End Sub
 
     Private Sub btnAdreslijst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdreslijst.Click
-        FrmLijstAdressen.Start()
+        FrmLijsten.Start(DataBestand, "adres", "")
     End Sub
 
     Private Sub btnEinde_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEinde.Click

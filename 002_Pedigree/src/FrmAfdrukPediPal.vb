@@ -272,7 +272,9 @@ Public Class FrmAfdrukPediPal
                      & " and vluchtendetail.ringnummer='" & Replace(RingnummerDuif, "'", "''") & "  ' and vluchtendetail.palmares<>'N') order by vluchten.sortdatum desc,losplaats,round(aantal) desc"
         Tafel = Init.RunQuery(InitPedigree.DataBestand, vQuery, False, Nothing)
 
-        If Tafel.Rows.Count > 0 Then
+        ' The left join also returns the other birds' rows, without a flight: only rows with a
+        ' losplaats are this bird's palmares.
+        If Tafel.Select("losplaats <> ''").Length > 0 Then
 
             Call ZetHoofdingPalmares()
 

@@ -34,7 +34,7 @@ Partial Class FrmKaart
         Me.inpTekst0.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.inpTekst0.KeyEnterRaise = False
         Me.inpTekst0.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpTekst0.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGeen
+        Me.inpTekst0.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpTekst0.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpTekst0.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpTekst0.LabelNaam = ""
@@ -43,9 +43,9 @@ Partial Class FrmKaart
         Me.inpTekst0.Size = New System.Drawing.Size(400, 20)
         Me.inpTekst0.TabIndex = 0
         Me.inpTekst0.Tekst = "1234567890123456789012345678901234567890"
-        Me.inpTekst0.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLinks
+        Me.inpTekst0.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpTekst0.TekstBackColor = System.Drawing.SystemColors.Window
-        Me.inpTekst0.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGeen
+        Me.inpTekst0.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpTekst0.TekstEditColor = System.Drawing.Color.Black
         Me.inpTekst0.TekstEnabled = True
         Me.inpTekst0.TekstFont = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

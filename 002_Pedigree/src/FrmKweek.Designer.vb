@@ -64,15 +64,15 @@ Partial Class FrmKweek
         resources.ApplyResources(Me.inpNaam, "inpNaam")
         Me.inpNaam.KeyEnterRaise = True
         Me.inpNaam.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpNaam.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGEEN
+        Me.inpNaam.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNaam.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpNaam.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpNaam.LabelNaam = "Naam       :"
         Me.inpNaam.Name = "inpNaam"
         Me.inpNaam.Tekst = ""
-        Me.inpNaam.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLeft
+        Me.inpNaam.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpNaam.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpNaam.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtALL
+        Me.inpNaam.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpNaam.TekstEditColor = System.Drawing.Color.Black
         Me.inpNaam.TekstEnabled = True
         Me.inpNaam.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -162,15 +162,15 @@ Partial Class FrmKweek
         resources.ApplyResources(Me.inpTekst3, "inpTekst3")
         Me.inpTekst3.KeyEnterRaise = True
         Me.inpTekst3.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpTekst3.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGEEN
+        Me.inpTekst3.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpTekst3.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpTekst3.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpTekst3.LabelNaam = ""
         Me.inpTekst3.Name = "inpTekst3"
         Me.inpTekst3.Tekst = ""
-        Me.inpTekst3.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLeft
+        Me.inpTekst3.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpTekst3.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpTekst3.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtALL
+        Me.inpTekst3.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpTekst3.TekstEditColor = System.Drawing.Color.Black
         Me.inpTekst3.TekstEnabled = True
         Me.inpTekst3.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -225,7 +225,7 @@ Partial Class FrmKweek
         Me.Teken1.Name = "Teken1"
         Me.Teken1.OpvullingColor = System.Drawing.Color.Empty
         Me.Teken1.TabStop = False
-        Me.Teken1.Tekening = NorteBex.Teken.dtTekening.dtVierkant
+        Me.Teken1.Tekening = NorteBex.Teken.dtTekening.Rechthoek
         '
         'inpMoeder
         '
@@ -233,15 +233,15 @@ Partial Class FrmKweek
         resources.ApplyResources(Me.inpMoeder, "inpMoeder")
         Me.inpMoeder.KeyEnterRaise = True
         Me.inpMoeder.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpMoeder.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGEEN
+        Me.inpMoeder.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpMoeder.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpMoeder.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpMoeder.LabelNaam = "Moeder     :"
         Me.inpMoeder.Name = "inpMoeder"
         Me.inpMoeder.Tekst = ""
-        Me.inpMoeder.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLeft
+        Me.inpMoeder.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpMoeder.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpMoeder.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtALL
+        Me.inpMoeder.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpMoeder.TekstEditColor = System.Drawing.Color.Black
         Me.inpMoeder.TekstEnabled = True
         Me.inpMoeder.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -258,15 +258,15 @@ Partial Class FrmKweek
         resources.ApplyResources(Me.inpTekst4, "inpTekst4")
         Me.inpTekst4.KeyEnterRaise = True
         Me.inpTekst4.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpTekst4.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGEEN
+        Me.inpTekst4.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpTekst4.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpTekst4.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpTekst4.LabelNaam = ""
         Me.inpTekst4.Name = "inpTekst4"
         Me.inpTekst4.Tekst = ""
-        Me.inpTekst4.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLeft
+        Me.inpTekst4.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpTekst4.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpTekst4.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtALL
+        Me.inpTekst4.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpTekst4.TekstEditColor = System.Drawing.Color.Black
         Me.inpTekst4.TekstEnabled = True
         Me.inpTekst4.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -283,15 +283,15 @@ Partial Class FrmKweek
         resources.ApplyResources(Me.inpTekst2, "inpTekst2")
         Me.inpTekst2.KeyEnterRaise = True
         Me.inpTekst2.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpTekst2.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGEEN
+        Me.inpTekst2.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpTekst2.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpTekst2.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpTekst2.LabelNaam = ""
         Me.inpTekst2.Name = "inpTekst2"
         Me.inpTekst2.Tekst = ""
-        Me.inpTekst2.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLeft
+        Me.inpTekst2.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpTekst2.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpTekst2.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtALL
+        Me.inpTekst2.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpTekst2.TekstEditColor = System.Drawing.Color.Black
         Me.inpTekst2.TekstEnabled = True
         Me.inpTekst2.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -316,15 +316,15 @@ Partial Class FrmKweek
         resources.ApplyResources(Me.inpTekst1, "inpTekst1")
         Me.inpTekst1.KeyEnterRaise = True
         Me.inpTekst1.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpTekst1.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGEEN
+        Me.inpTekst1.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpTekst1.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpTekst1.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpTekst1.LabelNaam = ""
         Me.inpTekst1.Name = "inpTekst1"
         Me.inpTekst1.Tekst = ""
-        Me.inpTekst1.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLeft
+        Me.inpTekst1.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpTekst1.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpTekst1.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtALL
+        Me.inpTekst1.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpTekst1.TekstEditColor = System.Drawing.Color.Black
         Me.inpTekst1.TekstEnabled = True
         Me.inpTekst1.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -341,15 +341,15 @@ Partial Class FrmKweek
         resources.ApplyResources(Me.inpVader, "inpVader")
         Me.inpVader.KeyEnterRaise = True
         Me.inpVader.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpVader.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGEEN
+        Me.inpVader.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpVader.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpVader.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpVader.LabelNaam = "Vader      :"
         Me.inpVader.Name = "inpVader"
         Me.inpVader.Tekst = ""
-        Me.inpVader.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLeft
+        Me.inpVader.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpVader.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpVader.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtALL
+        Me.inpVader.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpVader.TekstEditColor = System.Drawing.Color.Black
         Me.inpVader.TekstEnabled = True
         Me.inpVader.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -366,15 +366,15 @@ Partial Class FrmKweek
         resources.ApplyResources(Me.inpNummer, "inpNummer")
         Me.inpNummer.KeyEnterRaise = True
         Me.inpNummer.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpNummer.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.dtGEEN
+        Me.inpNummer.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNummer.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpNummer.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpNummer.LabelNaam = "Nummer     :"
         Me.inpNummer.Name = "inpNummer"
         Me.inpNummer.Tekst = ""
-        Me.inpNummer.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.dtLeft
+        Me.inpNummer.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpNummer.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpNummer.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.dtALL
+        Me.inpNummer.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpNummer.TekstEditColor = System.Drawing.Color.Black
         Me.inpNummer.TekstEnabled = True
         Me.inpNummer.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

@@ -300,6 +300,7 @@ Public Class FrmKweek
         Dim dt As DataTable
         Dim aantalRecords As Integer
         Dim lbl_ringNummer As String
+        Dim _geslacht As String
         For i = 0 To 299
 
             '-- Nu de kweek opbouwen ---------------------
@@ -312,13 +313,17 @@ Public Class FrmKweek
             dt = Nothing
 
             If aantalRecords = 0 Then
+                ' The sex is stored as the code that SchrijfKweekDetail writes: M gives 1, V or F 2.
+                _geslacht = "0"
+                If dg.Item(3, i).Value.ToString.ToUpper = "M" Then _geslacht = "1"
+                If dg.Item(3, i).Value.ToString.ToUpper = "V" Or dg.Item(3, i).Value.ToString.ToUpper = "F" Then _geslacht = "2"
                 _cmd = ""
                 _cmd = _cmd & "INSERT INTO duiven "
                 _cmd = _cmd & "(ringnummer,naam,geslacht,kleur,vader,moeder) "
                 _cmd = _cmd & "VALUES("
                 _cmd = _cmd & "'" & dg.Item(2, i).Value.ToString.Replace("'", "''") & "'"     'ring
                 _cmd = _cmd & ",''"     'naam
-                _cmd = _cmd & ",'" & dg.Item(3, i).Value.ToString.Replace("'", "''") & "'"     'geslacht
+                _cmd = _cmd & ",'" & _geslacht & "'"     'geslacht
                 _cmd = _cmd & ",'" & dg.Item(4, i).Value.ToString.Replace("'", "''") & "'"     'kleur
                 _cmd = _cmd & ",'" & inpVader.Tekst.Replace("'", "''") & "'"     'Vader
                 _cmd = _cmd & ",'" & inpMoeder.Tekst.Replace("'", "''") & "'"     'Moeder
@@ -707,6 +712,7 @@ NextI:
         Dim Header As String
         Dim RijIndex As Integer
         Dim i As Integer
+        Dim _geslacht As Short
 
         ' Printing needs a loaded record.
         If inpNummer.Tekst.Trim = "" Then Exit Sub
@@ -782,7 +788,11 @@ NextI:
                 Tekst = Tekst & dg.Item(0, i).Value.ToString.PadRight(13)
                 Tekst = Tekst & dg.Item(1, i).Value.ToString.PadRight(11)
                 Tekst = Tekst & dg.Item(2, i).Value.ToString.PadRight(11)
-                Tekst = Tekst & GeslachtsCode(Val(dg.Item(3, i).Value)).ToString.PadRight(11)
+                ' The grid holds the sex letter; GeslachtsCode takes the code SchrijfKweekDetail stores.
+                _geslacht = 0
+                If dg.Item(3, i).Value.ToString.ToUpper = "M" Then _geslacht = 1
+                If dg.Item(3, i).Value.ToString.ToUpper = "V" Or dg.Item(3, i).Value.ToString.ToUpper = "F" Then _geslacht = 2
+                Tekst = Tekst & GeslachtsCode(_geslacht).ToString.PadRight(11)
                 Tekst = Tekst & dg.Item(4, i).Value.ToString.PadRight(16)
                 Tekst = Tekst & dg.Item(5, i).Value.ToString.PadRight(27)
                 Rij = RijIndex : Kol = 2 : FontGrote = 10

@@ -90,7 +90,7 @@ Public Class FrmLijstPrijzenPerDuif
         ' Position 4 skips the two-letter country code and the dash that LoadListBoxRingen puts in
         ' front of the ring number. The 12 characters match the width the ring number is padded to
         ' there. If either width changes in LoadListBoxRingen, this lookup reads the wrong text.
-        ringnummer = Mid(cbbRingnummers.Text, 4, 12).Trim
+        ringnummer = Mid(ring, 4, 12).Trim
         Sql = "Select vluchten.*, vluchtendetail.* from vluchtendetail inner join vluchten "
         ' The detail row's first five characters of sleutel identify its race in vluchten. Quotes
         ' in the ring number are doubled so the text stays inside the SQL literal.

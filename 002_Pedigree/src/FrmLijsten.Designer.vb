@@ -145,7 +145,7 @@ Partial Class FrmLijsten
         Me.Teken1.OpvullingColor = System.Drawing.Color.Empty
         Me.Teken1.Size = New System.Drawing.Size(400, 2)
         Me.Teken1.TabIndex = 3
-        Me.Teken1.Tekening = NorteBex.Teken.dtTekening.Lijn
+        Me.Teken1.Tekening = NorteBex.Teken.dtTekening.LijnHorizontaal
         '
         'btnFilterOK
         '
@@ -175,9 +175,9 @@ Partial Class FrmLijsten
         Me.inpFilterEinde.Size = New System.Drawing.Size(213, 26)
         Me.inpFilterEinde.TabIndex = 1
         Me.inpFilterEinde.Tekst = ""
-        Me.inpFilterEinde.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Left
+        Me.inpFilterEinde.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpFilterEinde.TekstBackColor = System.Drawing.SystemColors.Window
-        Me.inpFilterEinde.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Normal
+        Me.inpFilterEinde.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpFilterEinde.TekstEditColor = System.Drawing.Color.Black
         Me.inpFilterEinde.TekstEnabled = True
         Me.inpFilterEinde.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -204,9 +204,9 @@ Partial Class FrmLijsten
         Me.inpFilterBegin.Size = New System.Drawing.Size(213, 26)
         Me.inpFilterBegin.TabIndex = 0
         Me.inpFilterBegin.Tekst = ""
-        Me.inpFilterBegin.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Left
+        Me.inpFilterBegin.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpFilterBegin.TekstBackColor = System.Drawing.SystemColors.Window
-        Me.inpFilterBegin.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Normal
+        Me.inpFilterBegin.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpFilterBegin.TekstEditColor = System.Drawing.Color.Black
         Me.inpFilterBegin.TekstEnabled = True
         Me.inpFilterBegin.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

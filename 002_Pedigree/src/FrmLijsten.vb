@@ -93,6 +93,9 @@ Public Class FrmLijsten : Inherits System.Windows.Forms.Form
 
     If Trim(OpzoekSQL) = "" Then OpzoekSQL = "SELECT * FROM " & Tafel
 
+    ' Mono binds the grid again when its window is made, which drops the titles, alignments and
+    ' row numbers set below, so the window is made before the binding.
+    Dim GridVenster As IntPtr = dg.Handle
     dg.DataSource = RunQuery(DataBestand, OpzoekSQL, False, Nothing)
     Application.DoEvents()
     ZetCheckbox()

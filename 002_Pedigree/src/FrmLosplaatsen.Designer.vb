@@ -52,7 +52,7 @@ Partial Class FrmLosplaatsen
         Me.inpNaam.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.inpNaam.KeyEnterRaise = True
         Me.inpNaam.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpNaam.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.Geen
+        Me.inpNaam.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNaam.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpNaam.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpNaam.LabelNaam = "Naam       :"
@@ -61,9 +61,9 @@ Partial Class FrmLosplaatsen
         Me.inpNaam.Size = New System.Drawing.Size(330, 26)
         Me.inpNaam.TabIndex = 1
         Me.inpNaam.Tekst = ""
-        Me.inpNaam.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Left
+        Me.inpNaam.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpNaam.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpNaam.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Vlak
+        Me.inpNaam.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNaam.TekstEditColor = System.Drawing.Color.Black
         Me.inpNaam.TekstEnabled = True
         Me.inpNaam.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -145,7 +145,7 @@ Partial Class FrmLosplaatsen
         Me.Teken2.OpvullingColor = System.Drawing.Color.Empty
         Me.Teken2.Size = New System.Drawing.Size(1, 156)
         Me.Teken2.TabIndex = 25
-        Me.Teken2.Tekening = NorteBex.Teken.dtTekening.Horizontaal
+        Me.Teken2.Tekening = NorteBex.Teken.dtTekening.LijnHorizontaal
         '
         'btnOpslaan
         '
@@ -168,7 +168,7 @@ Partial Class FrmLosplaatsen
         Me.inpBasis.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.inpBasis.KeyEnterRaise = True
         Me.inpBasis.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpBasis.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.Geen
+        Me.inpBasis.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpBasis.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpBasis.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpBasis.LabelNaam = "Basis      :"
@@ -177,9 +177,9 @@ Partial Class FrmLosplaatsen
         Me.inpBasis.Size = New System.Drawing.Size(168, 26)
         Me.inpBasis.TabIndex = 4
         Me.inpBasis.Tekst = ""
-        Me.inpBasis.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Left
+        Me.inpBasis.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpBasis.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpBasis.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Vlak
+        Me.inpBasis.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpBasis.TekstEditColor = System.Drawing.Color.Black
         Me.inpBasis.TekstEnabled = True
         Me.inpBasis.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -195,7 +195,7 @@ Partial Class FrmLosplaatsen
         Me.inpWgs2.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.inpWgs2.KeyEnterRaise = True
         Me.inpWgs2.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpWgs2.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.Geen
+        Me.inpWgs2.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpWgs2.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpWgs2.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpWgs2.LabelNaam = "Wgs 2      :"
@@ -204,9 +204,9 @@ Partial Class FrmLosplaatsen
         Me.inpWgs2.Size = New System.Drawing.Size(177, 26)
         Me.inpWgs2.TabIndex = 3
         Me.inpWgs2.Tekst = ""
-        Me.inpWgs2.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Left
+        Me.inpWgs2.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpWgs2.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpWgs2.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Vlak
+        Me.inpWgs2.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpWgs2.TekstEditColor = System.Drawing.Color.Black
         Me.inpWgs2.TekstEnabled = True
         Me.inpWgs2.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -222,7 +222,7 @@ Partial Class FrmLosplaatsen
         Me.inpWgs1.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.inpWgs1.KeyEnterRaise = True
         Me.inpWgs1.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpWgs1.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.Geen
+        Me.inpWgs1.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpWgs1.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpWgs1.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpWgs1.LabelNaam = "Wgs 1      :"
@@ -231,9 +231,9 @@ Partial Class FrmLosplaatsen
         Me.inpWgs1.Size = New System.Drawing.Size(177, 26)
         Me.inpWgs1.TabIndex = 2
         Me.inpWgs1.Tekst = ""
-        Me.inpWgs1.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Left
+        Me.inpWgs1.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpWgs1.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpWgs1.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Vlak
+        Me.inpWgs1.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpWgs1.TekstEditColor = System.Drawing.Color.Black
         Me.inpWgs1.TekstEnabled = True
         Me.inpWgs1.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -249,7 +249,7 @@ Partial Class FrmLosplaatsen
         Me.inpNummer.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.inpNummer.KeyEnterRaise = True
         Me.inpNummer.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpNummer.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.Geen
+        Me.inpNummer.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNummer.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpNummer.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpNummer.LabelNaam = "Nummer     :"
@@ -258,9 +258,9 @@ Partial Class FrmLosplaatsen
         Me.inpNummer.Size = New System.Drawing.Size(141, 26)
         Me.inpNummer.TabIndex = 0
         Me.inpNummer.Tekst = ""
-        Me.inpNummer.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Left
+        Me.inpNummer.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpNummer.TekstBackColor = System.Drawing.SystemColors.Info
-        Me.inpNummer.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Vlak
+        Me.inpNummer.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpNummer.TekstEditColor = System.Drawing.Color.Black
         Me.inpNummer.TekstEnabled = True
         Me.inpNummer.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -386,7 +386,6 @@ Partial Class FrmLosplaatsen
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(627, 227)
         Me.ControlBox = False
         Me.Controls.Add(Me.panKnoppen)
         Me.Controls.Add(Me.panIngave)
@@ -398,6 +397,9 @@ Partial Class FrmLosplaatsen
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Losplaatsen"
+        ' After the title: Mono keeps the outer size when the title bar appears, which would cut off
+        ' the bottom of the client area.
+        Me.ClientSize = New System.Drawing.Size(627, 227)
         Me.panIngave.ResumeLayout(False)
         Me.panIngave.PerformLayout()
         Me.panKnoppen.ResumeLayout(False)

@@ -285,7 +285,7 @@ Public Class FrmLosplaatsen
     End Sub
 
     Private Sub btnLijst_Click(sender As Object, e As EventArgs) Handles btnLijst.Click
-        FrmLijstLosplaatsen.Start()
+        FrmLijsten.Start(DataBestand, "losplaats", "")
     End Sub
 
     ''' <summary>

@@ -13,6 +13,9 @@ Public Class FrmOpzoeken
             ' An empty view returns -1 without showing the form.
             Exit Function
         End If
+        ' Mono binds the grid again when its window is made, which drops the widths and hidden
+        ' columns IniGrid sets, so the window is made before the binding.
+        Dim GridVenster As IntPtr = dg.Handle
         dg.DataSource = vTafel
         dg.CurrentCell = dg.Item(0, 0)
         '

@@ -441,7 +441,7 @@ Public Class FrmParamet
     End Sub
 
     Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
-        If RadioButton3.Checked = True Then InitPedigree.LicentieTaal = "N"
+        If RadioButton3.Checked = True Then InitPedigree.LicentieTaal = "E"
     End Sub
 
 #Region "Fotoknoppen"
@@ -524,14 +524,14 @@ Public Class FrmParamet
 
     ''' <summary>
     ''' This copies a chosen photo into PatFotos unless it already sits there; the folder test
-    ''' ignores case and assumes PatFotos ends in a backslash. For example, D:\Beelden\duif.jpg
-    ''' becomes PatFotos &amp; "duif.jpg", and vfoto is changed to that path.
+    ''' ignores case and assumes PatFotos ends in the system's separator. For example,
+    ''' D:\Beelden\duif.jpg becomes PatFotos &amp; "duif.jpg", and vfoto is changed to that path.
     ''' </summary>
     Private Sub KopieFotoNaarFotofolder(ByRef vfoto As String)
         Dim padnaam As String = System.IO.Path.GetFileName(vfoto)
         Dim padnaam1 As String = System.IO.Path.GetDirectoryName(vfoto)
 
-        If padnaam1.ToUpper & "\" <> InitPedigree.PatFotos.ToUpper Then
+        If padnaam1.ToUpper & System.IO.Path.DirectorySeparatorChar <> InitPedigree.PatFotos.ToUpper Then
             FileCopy(vfoto, InitPedigree.PatFotos & padnaam)
         End If
         vfoto = InitPedigree.PatFotos & padnaam
@@ -568,7 +568,7 @@ Public Class FrmParamet
 
     ''' <summary>
     ''' This fills the list with the named colours of Color whose brightness passes
-    ''' SelecteerKleuren, plus "White" and a "nothing" entry. The designer sets Sorted, so items
+    ''' SelecteerKleuren, plus "White" and a "Nothing" entry. The designer sets Sorted, so items
     ''' appear alphabetically, not in the order they are added.
     ''' </summary>
     Private Sub LaadComboBoxKleurenPrestatieBoxen(vBox As ComboBox)
@@ -588,7 +588,7 @@ Public Class FrmParamet
                 vBox.Items.Add(colors(jj).Name.Trim())
             End If
         Next
-        vBox.Items.Add("nothing")
+        vBox.Items.Add("Nothing")
     End Sub
 
     Private Sub cboSheetBackColor_DrawItem(sender As Object, e As DrawItemEventArgs) Handles cmbboxkleurVrouwelijk.DrawItem, cmbBoxkleurMannelijk.DrawItem

@@ -52,7 +52,7 @@ Partial Class FrmSnelheid
         Me.inpAfstand.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.inpAfstand.KeyEnterRaise = True
         Me.inpAfstand.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpAfstand.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.Geen
+        Me.inpAfstand.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpAfstand.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpAfstand.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpAfstand.LabelNaam = "Afstand :"
@@ -63,7 +63,7 @@ Partial Class FrmSnelheid
         Me.inpAfstand.Tekst = ""
         Me.inpAfstand.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpAfstand.TekstBackColor = System.Drawing.SystemColors.Window
-        Me.inpAfstand.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Rand
+        Me.inpAfstand.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpAfstand.TekstEditColor = System.Drawing.Color.Black
         Me.inpAfstand.TekstEnabled = True
         Me.inpAfstand.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -79,7 +79,7 @@ Partial Class FrmSnelheid
         Me.inpLostijd.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.inpLostijd.KeyEnterRaise = True
         Me.inpLostijd.LabelBackColor = System.Drawing.SystemColors.Control
-        Me.inpLostijd.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.Geen
+        Me.inpLostijd.LabelBorderStyle = NorteBex.InputDT.dtBorderConstant.None
         Me.inpLostijd.LabelFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.inpLostijd.LabelForeColor = System.Drawing.SystemColors.ControlText
         Me.inpLostijd.LabelNaam = "Lostijd :"
@@ -90,7 +90,7 @@ Partial Class FrmSnelheid
         Me.inpLostijd.Tekst = "8.00"
         Me.inpLostijd.TekstAlignment = NorteBex.InputDT.dtTekstAlignment.Links
         Me.inpLostijd.TekstBackColor = System.Drawing.SystemColors.Window
-        Me.inpLostijd.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.Rand
+        Me.inpLostijd.TekstBorderStyle = NorteBex.InputDT.dtBorderConstant.FixedSingle
         Me.inpLostijd.TekstEditColor = System.Drawing.Color.Black
         Me.inpLostijd.TekstEnabled = True
         Me.inpLostijd.TekstFont = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -154,7 +154,6 @@ Partial Class FrmSnelheid
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(319, 427)
         Me.ControlBox = False
         Me.Controls.Add(Me.btnEinde)
         Me.Controls.Add(Me.PictureBox1)
@@ -171,6 +170,9 @@ Partial Class FrmSnelheid
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Uitreken snelheid"
+        ' After the title: Mono keeps the outer size when the title bar appears, which would cut off
+        ' the bottom of the client area.
+        Me.ClientSize = New System.Drawing.Size(319, 427)
         CType(Me.Dg, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

@@ -153,13 +153,13 @@ Module Init
             vFout.Programma = "Init"
             vFout.Source = "Fout in sql string : " & vStrSQL
             Dim antw As MsgBoxResult = Algemeen.StartFout(vFout)
-            If Debug Then frmViewGrid.Start(vDatabestand, "", vStrSQL)
+            If Debug Then FrmLijsten.Start(vDatabestand, "", vStrSQL)
 
         Finally
             Da = Nothing
             Ds = Nothing
             ' Runs in Finally, so the grid also opens after an error.
-            If showData = True Then frmViewGrid.Start(vDatabestand, "", vStrSQL)
+            If showData = True Then FrmLijsten.Start(vDatabestand, "", vStrSQL)
         End Try
 
         Return vTafel
@@ -401,7 +401,7 @@ Module Init
         vSong = CInt(Trim(UCase(vSong)))
         Select Case vSong
             Case Soundcode.FOUT
-                ' Sound is kernel32 Beep with frequency in Hz and duration in ms. It blocks until
+                ' Sound plays a tone (as kernel32 Beep did) with frequency in Hz and duration in ms. It blocks until
                 ' the tone ends.
                 Sound(800, 250)
                 Sound(600, 250)
@@ -458,7 +458,11 @@ Module Init
         End If
     End Function
 
-    Public Declare Unicode Function Sound Lib "KERNEL32.DLL" Alias "Beep" (ByVal dwFreq As Int32, ByVal dwDuration As Int32) As Boolean
+    ''' <summary>Stands in for kernel32 Beep, which does not exist here: the same tone through Console.Beep.</summary>
+    Public Function Sound(ByVal dwFreq As Int32, ByVal dwDuration As Int32) As Boolean
+        Console.Beep(dwFreq, dwDuration)
+        Return True
+    End Function
 
     <DllImport("wininet.dll", EntryPoint:="InternetGetConnectedState")>
     Public Function InternetGetConnectedState(ByRef Description As Integer, ByVal ReservedValue As Integer) As Boolean

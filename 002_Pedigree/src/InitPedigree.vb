@@ -2,7 +2,8 @@ Module InitPedigree
     Public HelpBestand As String
     'voor info van toegangscode
     Public Pat As String = ProgrammaPat()
-    Public PatFotos As String = Pat & "Fotos\"
+    ' The system's own separator: under Mono, Image.FromFile does not take a backslash for one.
+    Public PatFotos As String = Pat & "Fotos" & System.IO.Path.DirectorySeparatorChar
     Public DataBestand As String = "pedigree.mdb"
     Public DthokbeheerHelp As New HelpProvider
     Public Logo As String = "(c)2026 Data Technology Zalvinix"

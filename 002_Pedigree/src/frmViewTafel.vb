@@ -60,15 +60,12 @@ Friend Module AccessWriter
         Try
             Dim cat As New ADOX.CatalogClass()
             DirectCast(cat, ADOX._Catalog).Create(connStr)
-            ' Releases the catalog's COM object at once instead of waiting for garbage collection.
-            Marshal.FinalReleaseComObject(cat)
         Catch ex As Exception
             ' Fallback: probeer ACE (als je met .accdb werkt)
             Dim connStrAce As String = $"Provider=Microsoft.ACE.OLEDB.12.0;Data Source={mdbPath};Jet OLEDB:Engine Type=5;"
             ' If ACE fails too, its exception reaches the caller and the Jet error is dropped.
             Dim cat2 As New ADOX.CatalogClass()
             DirectCast(cat2, ADOX._Catalog).Create(connStrAce)
-            Marshal.FinalReleaseComObject(cat2)
         End Try
     End Sub
 
