@@ -36,11 +36,6 @@ Public Class dtGrid
     ''' </summary>
     Dim NawerkCel As DataGridViewCell
     Dim NawerkWaarde As String
-    ''' <summary>
-    ''' The cell and its editing text as dgCellValidating left them (see OnCellEndEdit).
-    ''' </summary>
-    Dim NagekekenCel As DataGridViewCell
-    Dim NagekekenTekst As String
 
     ''' <summary>
     ''' The row header shows the row number (from 1).
