@@ -305,6 +305,10 @@ Public Class AdressenTests
         Assert.Equal({"Noyon 171299 2True", "   1000.0000|     3000.00", "Snelheden uitrekenen", "1 naam"}, Gelezen)
         Dim Tekst As String = Afgedrukt("1000.0000")
         Assert.Matches("Peeters Jan(.|\n)*Noyon +Afstand : 120000 +Lostijd : 08.00(.|\n)*10.00 +1000.0000", Tekst)
+        ' In points on A4: "Peeters" in 12 pt Courier is 50.4 wide; the rule of 91 at 10 pt, 546 from column 2 (5).
+        Dim Woorden As String = PdfTekst(Directory.GetFiles(PdfMap, "*.pdf").Single, "-bbox")
+        Assert.Matches("xMin=""5\.\d+"" yMin=""[\d.]+"" xMax=""5\d\.\d+"" yMax=""[\d.]+"">Peeters<", Woorden)
+        Assert.Matches("xMin=""5\.\d+"" yMin=""[\d.]+"" xMax=""55[01]\.\d+"" yMax=""[\d.]+"">-{91}<", Woorden)
     End Sub
 
     <Fact>

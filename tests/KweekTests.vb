@@ -218,6 +218,8 @@ Public Class KweekTests
                     Kweek.btnVolgende.PerformClick()
                     BijDialoog(Of PrintPreviewDialog)(
                         Sub(Voorbeeld)
+                            ' Mono's preview leaves its own controller in the document once it has painted.
+                            Voorbeeld.Document.PrintController = New Printing.StandardPrintController
                             Voorbeeld.Document.Print()
                             Voorbeeld.Close()
                         End Sub)

@@ -156,7 +156,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
                 Dim index As Integer = 0
                 AddHandler doc.BeginPrint, Sub(s, e) index = 0
                 AddHandler doc.PrintPage, Sub(s, e)
-                                              DrawPage(e.Graphics, pages(index))
+                                              DrawPage(e.Graphics, pages(index), doc.PrintController.IsPreview)
                                               index += 1
                                               e.HasMorePages = index < pages.Count
                                           End Sub
@@ -173,19 +173,25 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
             End Using
         End Sub
 
-        Private Shared Sub DrawPage(g As Graphics, items As List(Of TextItem))
-            g.PageUnit = GraphicsUnit.Point
+        ''' <summary>
+        ''' Mono draws a preview page on a bitmap of 100 pixels an inch and a printed page in points, but
+        ''' converts GraphicsUnit.Point for neither, and sizes a Point font at the screen's 96 dpi. So the
+        ''' page is drawn in pixels scaled to points, with the fonts in those (world) units.
+        ''' </summary>
+        Private Shared Sub DrawPage(g As Graphics, items As List(Of TextItem), preview As Boolean)
+            g.PageUnit = GraphicsUnit.Pixel
+            If preview Then g.ScaleTransform(100.0F / 72.0F, 100.0F / 72.0F)
             For Each item As TextItem In items
-                Using f As Font = MakeFont(item.FontName, item.FontSize, item.Bold)
+                Using f As Font = MakeFont(item.FontName, item.FontSize, item.Bold, GraphicsUnit.World)
                     g.DrawString(item.Text, f, Brushes.Black, item.X, item.Y, StringFormat.GenericTypographic)
                 End Using
             Next
         End Sub
 
-        Private Shared Function MakeFont(name As String, size As Single, bold As Boolean) As Font
+        Private Shared Function MakeFont(name As String, size As Single, bold As Boolean, Optional unit As GraphicsUnit = GraphicsUnit.Point) As Font
             If String.IsNullOrWhiteSpace(name) Then name = "Courier New"
             If size <= 0 Then size = 10
-            Return New Font(name, size, If(bold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Point)
+            Return New Font(name, size, If(bold, FontStyle.Bold, FontStyle.Regular), unit)
         End Function
 
         Private Shared Function PointsPerUnit(mode As Short) As Single
