@@ -312,6 +312,34 @@ Public Class AdressenTests
     End Sub
 
     <Fact>
+    Public Sub SnelheidEndsOnTheFirstClickWhileItsGridIsEditing()
+        AdresEnLosplaatsen()
+        Dim BlijftOpen As Boolean
+        BijDialoog(Of FrmSnelheid)(
+            Sub(S)
+                S.Dg.Focus()
+                S.Dg.CurrentCell = S.Dg(0, 0)
+                S.Dg.EditingControl.Text = "10.00"
+                ' A real click: its mouse-down and mouse-up wait in the queue together.
+                Dim Punt As Point = S.btnEinde.PointToScreen(New Point(10, 10))
+                Shell("xdotool mousemove " & Punt.X & " " & Punt.Y & " click 1", AppWinStyle.Hide, True)
+                Dim Klok As New Timer With {.Interval = 3000, .Enabled = True}
+                AddHandler Klok.Tick, Sub()
+                                          Klok.Dispose()
+                                          BlijftOpen = True
+                                          S.Close()
+                                      End Sub
+            End Sub)
+        Open(Of FrmAdressen)(Hoofdmenu.AdressenToolStripMenuItem,
+            Sub(F)
+                Kies(0)
+                F.btnOpzoeken.PerformClick()
+                F.btnSnelheid.PerformClick()
+            End Sub)
+        Assert.False(BlijftOpen)
+    End Sub
+
+    <Fact>
     Public Sub DistanceAndSpeedFollowTheirFormulasAndTextsCompareWithoutCaseOrTrailingSpaces()
         ' Along one meridian from 50 to 51 degrees north: U = atan(B0 tan 50) = 0.871010 rad,
         ' V = atan(B0 tan 51) = 0.888475 rad, Care = sqrt(1 + 0.0067395 cos^2 50.5) = 1.0013625,

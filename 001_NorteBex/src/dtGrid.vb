@@ -36,6 +36,7 @@ Public Class dtGrid
     ''' </summary>
     Dim NawerkCel As DataGridViewCell
     Dim NawerkWaarde As String
+    Dim Verlaten As Boolean
 
     ''' <summary>
     ''' The row header shows the row number (from 1).
@@ -285,11 +286,27 @@ Public Class dtGrid
         If IsCurrentCellInEditMode AndAlso CurrentCellAddress = New Point(e.ColumnIndex, e.RowIndex) Then RefreshEdit()
     End Sub
 
+    ''' <summary>
+    ''' Mono ends the edit in OnLeave, within the mouse-down that takes the focus away. A handler of
+    ''' dgCellValidated that calls DoEvents would then take in that click's mouse-up before the
+    ''' button has seen its mouse-down, and the click would be lost: so there the event waits
+    ''' until the mouse-down is done.
+    ''' </summary>
+    Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+        Verlaten = True
+        MyBase.OnLeave(e)
+        Verlaten = False
+    End Sub
+
     Private Sub Nawerken(ByVal e As DataGridViewCellEventArgs)
         If NawerkCel IsNot Nothing AndAlso NawerkCel.ColumnIndex = e.ColumnIndex AndAlso NawerkCel.RowIndex = e.RowIndex Then
             If Not Object.Equals(NawerkCel.Value, NawerkWaarde) Then NawerkCel.Value = NawerkWaarde
             NawerkCel = Nothing
-            RaiseEvent dgCellValidated(Me, e)
+            If Verlaten Then
+                BeginInvoke(New Action(Sub() If Not IsDisposed Then RaiseEvent dgCellValidated(Me, e)))
+            Else
+                RaiseEvent dgCellValidated(Me, e)
+            End If
         End If
     End Sub
 
