@@ -41,7 +41,8 @@ Public Class HoofdmenuTests
             Assert.Contains("ringnummer", Geopend(Of Pedigree.FrmLijsten)(Hoofdmenu.DuivenToolStripMenuItem, AddressOf Tafel))
             Assert.Contains("losplaats", Geopend(Of Pedigree.FrmLijsten)(Hoofdmenu.WedstrijdenLijstToolStripMenuItem, AddressOf Tafel))
             Assert.NotNull(Geopend(Of Pedigree.FrmLijstPrijzenPerDuif)(Hoofdmenu.PrijzenPerDuifToolStripMenuItem, Function(f) f.Text))
-            Assert.NotNull(Geopend(Of Pedigree.FrmParamet)(Hoofdmenu.ParametersToolStripMenuItem, Function(f) f.Text))
+            ' The whole window shows (Mono first cut off Einde).
+            Assert.Equal("Parameters True", Geopend(Of Pedigree.FrmParamet)(Hoofdmenu.ParametersToolStripMenuItem, Function(f) f.Text & " " & (f.btnEinde.Bottom <= f.ClientSize.Height)))
             Assert.StartsWith("Exporteren", Geopend(Of Pedigree.FrmExportImportDuiven)(Hoofdmenu.ToolStripMenuItemExportDuiven, Function(f) f.Text))
             Assert.StartsWith("Importeren", Geopend(Of Pedigree.FrmExportImportDuiven)(Hoofdmenu.ToolStripMenuItemImportDuiven, Function(f) f.Text))
             Assert.Empty(Fouten.Teksten)
@@ -50,6 +51,18 @@ Public Class HoofdmenuTests
             Assert.False(Hoofdmenu.HoklijstToolStripMenuItem.Enabled)
             Hoofdmenu.EindeToolStripMenuItem.PerformClick()
             Assert.False(Hoofdmenu.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParametersOnANewUserProfileKeepTheHensBoxColour()
+        Dim Instellingen As Pedigree.My.MySettings = Pedigree.My.MySettings.Default
+        Using Hoofdmenu As Pedigree.FrmHoofdmenu = NieuweDataMap()
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.GetFullPath("profiel"))
+            Instellingen.Reload()
+            Geopend(Of Pedigree.FrmParamet)(Hoofdmenu.ParametersToolStripMenuItem, Function(f) f.Text)
+            Instellingen.Reload()
+            Assert.Equal("White", Instellingen.BoxkleurVrouwelijk)
         End Using
     End Sub
 
@@ -67,12 +80,15 @@ Public Class HoofdmenuTests
             BijDialoog(Of NorteBex.frmInputDTBox)(Sub(Vraag) Vraag.btnOK.PerformClick())
             Hoofdmenu.PedigreeToolStripMenuItem.PerformClick()
             Assert.Equal(0, Keuzes)
+            Dim Heel As Boolean
             BijDialoog(Of NorteBex.frmInputDTBox)(Sub(Vraag)
+                                                    Heel = Vraag.InputDT1.Bottom <= Vraag.ClientSize.Height And Vraag.btnOK.Bottom <= Vraag.ClientSize.Height
                                                     Vraag.InputDT1.Tekst = "123456789"
                                                     Vraag.btnOK.PerformClick()
                                                 End Sub)
             Hoofdmenu.PedigreeToolStripMenuItem.PerformClick()
             Assert.Equal(1, Keuzes)
+            Assert.True(Heel)
             For Poging As Integer = 1 To 50
                 If File.ReadAllText(Log).Contains("12-3456789Ped.pdf") Then Exit For
                 Threading.Thread.Sleep(200)

@@ -81,7 +81,6 @@ Partial Class frmInputDTBox
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(188, 92)
         Me.ControlBox = False
         Me.Controls.Add(Me.lblPrompt)
         Me.Controls.Add(Me.InputDT1)
@@ -94,6 +93,9 @@ Partial Class frmInputDTBox
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "InputDTBox"
+        ' After the title: Mono keeps the outer size when the title bar appears, which would cut off
+        ' the bottom of the client area.
+        Me.ClientSize = New System.Drawing.Size(188, 92)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -1053,7 +1053,6 @@ Partial Class FrmParamet
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(600, 668)
         Me.ControlBox = False
         Me.Controls.Add(Me.btnEinde)
         Me.Controls.Add(Me.TabControl1)
@@ -1063,6 +1062,9 @@ Partial Class FrmParamet
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Parameters"
+        ' After the title: Mono keeps the outer size when the title bar appears, which would cut off
+        ' the bottom of the client area.
+        Me.ClientSize = New System.Drawing.Size(600, 668)
         Me.TabControl1.ResumeLayout(False)
         Me.TabPage1.ResumeLayout(False)
         Me.Panel1.ResumeLayout(False)

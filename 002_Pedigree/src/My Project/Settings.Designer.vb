@@ -77,6 +77,15 @@ Namespace My
                 Me("BoxkleurVrouwelijk") = value
             End Set
         End Property
+
+        'Mono's settings provider saves a setting that was not read yet as empty, also in memory:
+        'so each one is read before the save.
+        Public Overrides Sub Save()
+            For Each Instelling As Global.System.Configuration.SettingsProperty In Me.Properties
+                Dim Waarde As Object = Me(Instelling.Name)
+            Next
+            MyBase.Save()
+        End Sub
     End Class
 End Namespace
 
