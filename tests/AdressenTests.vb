@@ -262,6 +262,25 @@ Public Class AdressenTests
         Assert.DoesNotContain("Zonder", Bladen(0) & Bladen(1))
     End Sub
 
+    <Fact>
+    Public Sub DistanceListOfSixtyOrSixtyOneSitesIsOnePage()
+        AdresEnLosplaatsen()
+        Dim Bladen As New List(Of Integer)
+        Open(Of FrmAdressen)(Hoofdmenu.AdressenToolStripMenuItem,
+            Sub(F)
+                Kies(0)
+                F.btnOpzoeken.PerformClick()
+                ' With Noyon and Orleans: 60 sites, then 61.
+                For Nummer As Integer = 1 To 59
+                    RunQuery("pedigree.mdb", "insert into losplaats (naam,wgs1,wgs2,basis) values ('Aalst " & Nummer.ToString("00") & "','50','3','')")
+                    If Nummer < 58 Then Continue For
+                    F.btnAfstanden.PerformClick()
+                    Bladen.Add(PdfTekst("afstandskaart.pdf").Split(ChrW(12)).Length - 1)
+                Next
+            End Sub)
+        Assert.Equal({1, 1}, Bladen)
+    End Sub
+
     ''' <summary>Chooses Noyon in FrmSnelheid, types the times, prints the speeds and ends.</summary>
     Private Sub Snelheden(ByVal S As FrmSnelheid)
         Kies(0)

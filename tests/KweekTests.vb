@@ -296,6 +296,58 @@ Public Class KweekTests
     End Sub
 
     <Fact>
+    Public Sub AnUnknownRingEndsNoChoiceOfThePedigreeMenu()
+        Using Hoofdmenu = Stamboom(), Fouten As New Meldingen
+            For Keuze As Short = 1 To 4
+                Call New FrmAfdrukPediPal().Start("99-999999", Keuze)
+            Next
+            ' Empty charts for the pedigrees, "Geen palmares" twice, and no record card.
+            Assert.Matches("(?s)99-999999Ped.pdf.*99-999999PedPal.pdf", Bekeken("99-999999PedPal.pdf"))
+            Assert.DoesNotContain("99-999999Fiche.pdf", Bekeken())
+            Assert.Equal(2, Fouten.Teksten.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CreatieEmptiesThePreviousParentsNames()
+        Using Hoofdmenu = Stamboom()
+            Sql("insert into kweek (nummer,vader,moeder) values ('00010','25-200001','25-200002')")
+            Dim Namen As String = ""
+            BijDialoog(Of FrmKweek)(
+                Sub(Kweek)
+                    Kweek.btnVolgende.PerformClick()
+                    Namen = Kweek.lblVadernaam.Text & "|"
+                    Kweek.btnNieuw.PerformClick()
+                    Namen &= Kweek.lblVadernaam.Text & Kweek.lblMoedernaam.Text
+                    Kweek.Close()
+                End Sub)
+            Hoofdmenu.KweekToolStripMenuItem.PerformClick()
+            Assert.Equal("Vader Blauw|", Namen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PedigreeMenusXmlIsNamedAfterTheRingWithoutSpaces()
+        Using Hoofdmenu = Stamboom()
+            BijDialoog(Of NorteBex.frmInputDTBox)(
+                Sub(Vraag)
+                    Vraag.InputDT1.Tekst = "26100001"
+                    Vraag.btnOK.PerformClick()
+                End Sub)
+            BijDialoog(Of NorteBex.FrmMenuMidden)(Sub(Menu) CType(Menu.panKnoppen.Controls(4), Button).PerformClick())
+            BijVenster("DialogForm",
+                Sub(Opslaan)
+                    For Each Naam As ComboBox In Opslaan.Controls.OfType(Of ComboBox)()
+                        If Naam.Text.StartsWith("Pedigree_") Then Naam.Text = Path.GetFullPath(Naam.Text)
+                    Next
+                    Opslaan.AcceptButton.PerformClick()
+                End Sub)
+            Hoofdmenu.PedigreeToolStripMenuItem.PerformClick()
+            Assert.Contains("<Ringnummer>26-100001</Ringnummer>", File.ReadAllText("Pedigree_26-100001.XML"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrizesPerPigeonListTheRingsAndPrintTheChosenOnesRacesByDateAndSite()
         Using Hoofdmenu = Stamboom()
             Dim Keuzes As New List(Of String)

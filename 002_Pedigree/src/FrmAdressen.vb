@@ -421,9 +421,10 @@ Public Class FrmAdressen
             tekst = tekst & Microsoft.VisualBasic.Right(Space(8) & Trim(Str(afstand)), 8) & " *"
             Printen(tekst, 0, 0, 11, Dubbeldruk, "")
         Next
-        Printen(New String(CChar("-"), LengteLijntje), 0, 0, 11, Dubbeldruk, "")
+        ' A last line that filled the page has closed it already, with its own rule.
+        If LijnTeller <> 0 Or dt.Rows.Count = 0 Then Printen(New String(CChar("-"), LengteLijntje), 0, 0, 11, Dubbeldruk, "")
         ' "@page" is the marker Printen turns into closing the current page.
-        Printen("@page", 0, 0, 11, Dubbeldruk, "")
+        If LijnTeller <> 0 Then Printen("@page", 0, 0, 11, Dubbeldruk, "")
         If IetsGedrukt Then
             If Not NaarPDF Then
                 Pedigree.Init.Printer.EndDoc()

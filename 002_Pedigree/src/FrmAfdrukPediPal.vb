@@ -38,7 +38,7 @@ Public Class FrmAfdrukPediPal
     Dim DuifFoto1Bestand As String
     Dim DuifFoto2bestand As String
     Dim DuifInfo As String
-    Dim DuifKleurPrestatie As String
+    Dim DuifKleurPrestatie As String = ""
 
     Dim FotoVaderBestand As String
     Dim FotoMoederbestand As String
@@ -1284,7 +1284,7 @@ Public Class FrmAfdrukPediPal
         Dim Tafel As DataTable
         Dim vQuery As String
 
-        Call Leesduif(RingnummerDuif)
+        If Leesduif(RingnummerDuif) = False Then Exit Sub
         Call ZetHoofdingFiche()
 
         ' TOP 32 keeps the list on one page: rows start at 400 and step 10, so 32 rows end at 710

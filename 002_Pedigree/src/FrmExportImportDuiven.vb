@@ -199,7 +199,7 @@ Public Class FrmExportImportDuiven
             ' inserts happen later.
             ds.ReadXml(vImportBestand)
             tblVerantwoordelijke = ds.Tables("Verantwoordelijke")
-            tblDuiven = ds.Tables("Duif")
+            tblDuiven = If(ds.Tables("Duif"), New DataTable)
             ds = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -220,7 +220,7 @@ Public Class FrmExportImportDuiven
             txt &= InitPedigree.trimTaal("Duif importeren\Importer ce pigeon", "") & " : " & Ringnummer & vbCrLf & vbCrLf & Naam
         End If
 
-        pbrVoortgang.Maximum = tblDuiven.Rows.Count - 1
+        pbrVoortgang.Maximum = Math.Max(0, tblDuiven.Rows.Count - 1)
 
         ' Nothing is written unless the user answers Yes.
         If MsgBox(txt, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then

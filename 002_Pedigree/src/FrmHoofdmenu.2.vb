@@ -103,7 +103,7 @@ Partial Public Class FrmHoofdmenu
 		Dim Ring As String = New NorteBex.frmInputDTBox().Antwoord("Pedigree", trimTaal("Ringnummer van de duif\Bague du pigeon", Taalcode), trimTaal("Ringnummer :\Bague :", Taalcode), "A-", 12, "", False)
 		If Trim(Ring) = "" Then Exit Sub
 		Dim Keuze As Short = ZetKeuzeMenu(Me, trimTaal("Pedigree,Palmares,Pedigree en palmares,Fiche,XML\Pedigree,Palmarès,Pedigree et palmarès,Fiche,XML", Taalcode), 0, 0, System.Drawing.Color.Beige, "Pedigree")
-		If Keuze > 0 Then FrmAfdrukPediPal.Start(MaakRing(Ring), Keuze)
+		If Keuze > 0 Then FrmAfdrukPediPal.Start(Trim(MaakRing(Ring)), Keuze)
 	End Sub
 
 	Private Sub DuivenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DuivenToolStripMenuItem.Click

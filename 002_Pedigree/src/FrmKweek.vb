@@ -393,6 +393,8 @@ NextI:
         inpTekst2.Tekst = ""
         inpTekst3.Tekst = ""
         inpTekst4.Tekst = ""
+        lblVadernaam.Text = ""
+        lblMoedernaam.Text = ""
     End Sub
 
     ''' <summary>

@@ -448,12 +448,12 @@ Public Class FrmParamet
     Private Sub btnOpen1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen1.Click
         ' KopieFotoNaarFotofolder takes the slot ByRef and rewrites it to the copy in PatFotos, so
         ' Load and the later save use that copy.
-        InitPedigree.FotoPedigree(1) = FrmSelecteerFoto.Start()
-        If Not InitPedigree.FotoPedigree(1) Is Nothing Then
-            If InitPedigree.FotoPedigree(1).Trim <> "" Then
-                Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(1))
-                Me.PictureBox1.Load(InitPedigree.FotoPedigree(1))
-            End If
+        Dim Foto As String = FrmSelecteerFoto.Start()
+        If Foto = "nothing" Then btnWis1_Click(sender, e)
+        If Trim(Foto) <> "" And Foto <> "nothing" Then
+            InitPedigree.FotoPedigree(1) = Foto
+            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(1))
+            Me.PictureBox1.Load(InitPedigree.FotoPedigree(1))
         End If
     End Sub
 
@@ -463,12 +463,12 @@ Public Class FrmParamet
     End Sub
 
     Private Sub btnOpen2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen2.Click
-        InitPedigree.FotoPedigree(2) = FrmSelecteerFoto.Start()
-        If Not InitPedigree.FotoPedigree(2) Is Nothing Then
-            If InitPedigree.FotoPedigree(2).Trim <> "" Then
-                Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(2))
-                Me.PictureBox2.Load(InitPedigree.FotoPedigree(2))
-            End If
+        Dim Foto As String = FrmSelecteerFoto.Start()
+        If Foto = "nothing" Then btnWis2_Click(sender, e)
+        If Trim(Foto) <> "" And Foto <> "nothing" Then
+            InitPedigree.FotoPedigree(2) = Foto
+            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(2))
+            Me.PictureBox2.Load(InitPedigree.FotoPedigree(2))
         End If
     End Sub
 
@@ -478,12 +478,12 @@ Public Class FrmParamet
     End Sub
 
     Private Sub btnOpen3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen3.Click
-        InitPedigree.FotoPedigree(3) = FrmSelecteerFoto.Start()
-        If Not InitPedigree.FotoPedigree(3) Is Nothing Then
-            If InitPedigree.FotoPedigree(3).Trim <> "" Then
-                Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(3))
-                Me.PictureBox3.Load(InitPedigree.FotoPedigree(3))
-            End If
+        Dim Foto As String = FrmSelecteerFoto.Start()
+        If Foto = "nothing" Then btnWis3_Click(sender, e)
+        If Trim(Foto) <> "" And Foto <> "nothing" Then
+            InitPedigree.FotoPedigree(3) = Foto
+            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(3))
+            Me.PictureBox3.Load(InitPedigree.FotoPedigree(3))
         End If
     End Sub
 
@@ -493,12 +493,12 @@ Public Class FrmParamet
     End Sub
 
     Private Sub btnOpen4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen4.Click
-        InitPedigree.FotoPedigree(4) = FrmSelecteerFoto.Start()
-        If Not InitPedigree.FotoPedigree(4) Is Nothing Then
-            If InitPedigree.FotoPedigree(4).Trim <> "" Then
-                Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(4))
-                Me.PictureBox4.Load(InitPedigree.FotoPedigree(4))
-            End If
+        Dim Foto As String = FrmSelecteerFoto.Start()
+        If Foto = "nothing" Then btnWis4_Click(sender, e)
+        If Trim(Foto) <> "" And Foto <> "nothing" Then
+            InitPedigree.FotoPedigree(4) = Foto
+            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(4))
+            Me.PictureBox4.Load(InitPedigree.FotoPedigree(4))
         End If
     End Sub
 
@@ -508,12 +508,12 @@ Public Class FrmParamet
     End Sub
 
     Private Sub btnOpen5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen5.Click
-        InitPedigree.FotoPedigree(5) = FrmSelecteerFoto.Start()
-        If Not InitPedigree.FotoPedigree(5) Is Nothing Then
-            If InitPedigree.FotoPedigree(5).Trim <> "" Then
-                Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(5))
-                Me.PictureBox5.Load(InitPedigree.FotoPedigree(5))
-            End If
+        Dim Foto As String = FrmSelecteerFoto.Start()
+        If Foto = "nothing" Then btnWis5_Click(sender, e)
+        If Trim(Foto) <> "" And Foto <> "nothing" Then
+            InitPedigree.FotoPedigree(5) = Foto
+            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(5))
+            Me.PictureBox5.Load(InitPedigree.FotoPedigree(5))
         End If
     End Sub
 
