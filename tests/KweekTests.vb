@@ -54,6 +54,31 @@ Public Class KweekTests
         Klok.Start()
     End Sub
 
+    ''' <summary>Answers Openen > Pedigree's ring question with Ring and its menu with choice Keuze (from 1).</summary>
+    Private Shared Sub Pedigreemenu(ByVal Hoofdmenu As FrmHoofdmenu, ByVal Ring As String, ByVal Keuze As Integer)
+        BijDialoog(Of NorteBex.frmInputDTBox)(
+            Sub(Vraag)
+                Vraag.InputDT1.Tekst = Ring
+                Vraag.btnOK.PerformClick()
+            End Sub)
+        BijDialoog(Of NorteBex.FrmMenuMidden)(Sub(Menu) CType(Menu.panKnoppen.Controls(Keuze - 1), Button).PerformClick())
+        Hoofdmenu.PedigreeToolStripMenuItem.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the next XML in the data folder: Mono's dialog opens in the folder it last used (kept in
+    ''' ~/.mono), so the suggested name gets the data folder.
+    ''' </summary>
+    Private Shared Sub BijOpslaan()
+        BijVenster("DialogForm",
+            Sub(Opslaan)
+                For Each Naam As ComboBox In Opslaan.Controls.OfType(Of ComboBox)()
+                    If Naam.Text.StartsWith("Pedigree_") Then Naam.Text = Path.GetFullPath(Naam.Text)
+                Next
+                Opslaan.AcceptButton.PerformClick()
+            End Sub)
+    End Sub
+
     ''' <summary>A user's click or choice where there is no PerformClick (label, grid row, combo item).</summary>
     Private Shared Sub Gebruik(ByVal Besturing As Control, Optional ByVal Methode As String = "OnClick")
         Besturing.GetType.GetMethod(Methode, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Besturing, {EventArgs.Empty})
@@ -243,13 +268,7 @@ Public Class KweekTests
     <Fact>
     Public Sub PedigreeFromTheMenuDrawsFourGenerationsThePhotoAndTheDemoMark()
         Using Hoofdmenu = Stamboom()
-            BijDialoog(Of NorteBex.frmInputDTBox)(
-                Sub(Vraag)
-                    Vraag.InputDT1.Tekst = "26100001"
-                    Vraag.btnOK.PerformClick()
-                End Sub)
-            BijDialoog(Of NorteBex.FrmMenuMidden)(Sub(Menu) CType(Menu.panKnoppen.Controls(0), Button).PerformClick())
-            Hoofdmenu.PedigreeToolStripMenuItem.PerformClick()
+            Pedigreemenu(Hoofdmenu, "26100001", 1)
             Dim Tekst As String = Geopend("26-100001Ped.pdf")
             For Each Deel As String In {"NL\26-100001", "Kampioen", "Vader Blauw", "Moeder Rosse", "Grootvader", "24-300002", "Overgrootvader", "22-500001"}
                 Assert.Contains(Deel, Tekst)
@@ -270,14 +289,7 @@ Public Class KweekTests
             Assert.Matches("(?s)Grootvader.*Palmares NL 26-100001 Kampioen.*Noyon", Geopend("26-100001PedPal.pdf"))
             Call New FrmAfdrukPediPal().Start("26-100001", 4)
             Assert.Matches("(?s)Info Kampioen.*Bourges 01-06-25", Geopend("26-100001Fiche.pdf"))
-            ' Mono's dialog opens in the folder it last used (kept in ~/.mono): the name gets the data folder.
-            BijVenster("DialogForm",
-                Sub(Opslaan)
-                    For Each Naam As ComboBox In Opslaan.Controls.OfType(Of ComboBox)()
-                        If Naam.Text.StartsWith("Pedigree_") Then Naam.Text = Path.GetFullPath(Naam.Text)
-                    Next
-                    Opslaan.AcceptButton.PerformClick()
-                End Sub)
+            BijOpslaan()
             Call New FrmAfdrukPediPal().Start("26-100001", 5)
             Dim Xml As New DataSet
             Xml.ReadXml(Directory.GetFiles(".", "Pedigree_26-100001*.XML").Single)
@@ -329,20 +341,8 @@ Public Class KweekTests
     <Fact>
     Public Sub PedigreeMenusXmlIsNamedAfterTheRingWithoutSpaces()
         Using Hoofdmenu = Stamboom()
-            BijDialoog(Of NorteBex.frmInputDTBox)(
-                Sub(Vraag)
-                    Vraag.InputDT1.Tekst = "26100001"
-                    Vraag.btnOK.PerformClick()
-                End Sub)
-            BijDialoog(Of NorteBex.FrmMenuMidden)(Sub(Menu) CType(Menu.panKnoppen.Controls(4), Button).PerformClick())
-            BijVenster("DialogForm",
-                Sub(Opslaan)
-                    For Each Naam As ComboBox In Opslaan.Controls.OfType(Of ComboBox)()
-                        If Naam.Text.StartsWith("Pedigree_") Then Naam.Text = Path.GetFullPath(Naam.Text)
-                    Next
-                    Opslaan.AcceptButton.PerformClick()
-                End Sub)
-            Hoofdmenu.PedigreeToolStripMenuItem.PerformClick()
+            BijOpslaan()
+            Pedigreemenu(Hoofdmenu, "26100001", 5)
             Assert.Contains("<Ringnummer>26-100001</Ringnummer>", File.ReadAllText("Pedigree_26-100001.XML"))
         End Using
     End Sub
