@@ -88,7 +88,6 @@ Partial Class FrmSelecteerFoto
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(329, 311)
         Me.ControlBox = False
         Me.Controls.Add(Me.btnWissen)
         Me.Controls.Add(Me.picFoto)
@@ -103,6 +102,9 @@ Partial Class FrmSelecteerFoto
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Opzoeken foto"
+        ' After the title: Mono keeps the outer size when the title bar appears, which would cut off
+        ' the bottom of the client area.
+        Me.ClientSize = New System.Drawing.Size(329, 311)
         CType(Me.picFoto, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
