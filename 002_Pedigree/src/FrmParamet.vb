@@ -446,15 +446,7 @@ Public Class FrmParamet
 
 #Region "Fotoknoppen"
     Private Sub btnOpen1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen1.Click
-        ' KopieFotoNaarFotofolder takes the slot ByRef and rewrites it to the copy in PatFotos, so
-        ' Load and the later save use that copy.
-        Dim Foto As String = FrmSelecteerFoto.Start()
-        If Foto = "nothing" Then btnWis1_Click(sender, e)
-        If Trim(Foto) <> "" And Foto <> "nothing" Then
-            InitPedigree.FotoPedigree(1) = Foto
-            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(1))
-            Me.PictureBox1.Load(InitPedigree.FotoPedigree(1))
-        End If
+        KiesFoto(1, Me.PictureBox1)
     End Sub
 
     Private Sub btnWis1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWis1.Click
@@ -463,13 +455,7 @@ Public Class FrmParamet
     End Sub
 
     Private Sub btnOpen2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen2.Click
-        Dim Foto As String = FrmSelecteerFoto.Start()
-        If Foto = "nothing" Then btnWis2_Click(sender, e)
-        If Trim(Foto) <> "" And Foto <> "nothing" Then
-            InitPedigree.FotoPedigree(2) = Foto
-            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(2))
-            Me.PictureBox2.Load(InitPedigree.FotoPedigree(2))
-        End If
+        KiesFoto(2, Me.PictureBox2)
     End Sub
 
     Private Sub btnWis2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWis2.Click
@@ -478,13 +464,7 @@ Public Class FrmParamet
     End Sub
 
     Private Sub btnOpen3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen3.Click
-        Dim Foto As String = FrmSelecteerFoto.Start()
-        If Foto = "nothing" Then btnWis3_Click(sender, e)
-        If Trim(Foto) <> "" And Foto <> "nothing" Then
-            InitPedigree.FotoPedigree(3) = Foto
-            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(3))
-            Me.PictureBox3.Load(InitPedigree.FotoPedigree(3))
-        End If
+        KiesFoto(3, Me.PictureBox3)
     End Sub
 
     Private Sub btnWis3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWis3.Click
@@ -493,13 +473,7 @@ Public Class FrmParamet
     End Sub
 
     Private Sub btnOpen4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen4.Click
-        Dim Foto As String = FrmSelecteerFoto.Start()
-        If Foto = "nothing" Then btnWis4_Click(sender, e)
-        If Trim(Foto) <> "" And Foto <> "nothing" Then
-            InitPedigree.FotoPedigree(4) = Foto
-            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(4))
-            Me.PictureBox4.Load(InitPedigree.FotoPedigree(4))
-        End If
+        KiesFoto(4, Me.PictureBox4)
     End Sub
 
     Private Sub btnWis4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWis4.Click
@@ -508,18 +482,30 @@ Public Class FrmParamet
     End Sub
 
     Private Sub btnOpen5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen5.Click
-        Dim Foto As String = FrmSelecteerFoto.Start()
-        If Foto = "nothing" Then btnWis5_Click(sender, e)
-        If Trim(Foto) <> "" And Foto <> "nothing" Then
-            InitPedigree.FotoPedigree(5) = Foto
-            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(5))
-            Me.PictureBox5.Load(InitPedigree.FotoPedigree(5))
-        End If
+        KiesFoto(5, Me.PictureBox5)
     End Sub
 
     Private Sub btnWis5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWis5.Click
         Me.PictureBox5.Image = Nothing
         InitPedigree.FotoPedigree(5) = ""
+    End Sub
+
+    ''' <summary>
+    ''' Photo slot Nr after FrmSelecteerFoto: Wissen ("nothing") clears it and its picture as the Wis
+    ''' buttons do, a chosen file fills it, and Annuleren ("") or OK without a file (Nothing) leave it.
+    ''' </summary>
+    Private Sub KiesFoto(ByVal Nr As Integer, ByVal Beeld As PictureBox)
+        Dim Foto As String = FrmSelecteerFoto.Start()
+        If Foto = "nothing" Then
+            Beeld.Image = Nothing
+            InitPedigree.FotoPedigree(Nr) = ""
+        ElseIf Trim(Foto) <> "" Then
+            ' KopieFotoNaarFotofolder takes the slot ByRef and rewrites it to the copy in PatFotos, so
+            ' Load and the later save use that copy.
+            InitPedigree.FotoPedigree(Nr) = Foto
+            Call KopieFotoNaarFotofolder(InitPedigree.FotoPedigree(Nr))
+            Beeld.Load(InitPedigree.FotoPedigree(Nr))
+        End If
     End Sub
 
     ''' <summary>
