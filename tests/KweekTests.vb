@@ -243,10 +243,15 @@ Public Class KweekTests
                     Kweek.btnVolgende.PerformClick()
                     BijDialoog(Of PrintPreviewDialog)(
                         Sub(Voorbeeld)
-                            ' Mono's preview leaves its own controller in the document once it has painted.
-                            Voorbeeld.Document.PrintController = New Printing.StandardPrintController
-                            Voorbeeld.Document.Print()
-                            Voorbeeld.Close()
+                            ' The user's click on Print, the first button of the preview's tool bar.
+                            Dim Balk As ToolBar = Voorbeeld.Controls.OfType(Of ToolBar).Single
+                            Dim Punt As Point = Balk.PointToScreen(Balk.Buttons(0).Rectangle.Location + New Size(10, 10))
+                            Shell("xdotool mousemove " & Punt.X & " " & Punt.Y & " click 1", AppWinStyle.Hide, True)
+                            Dim Klok As New Timer With {.Interval = 3000, .Enabled = True}
+                            AddHandler Klok.Tick, Sub()
+                                                      Klok.Dispose()
+                                                      Voorbeeld.Close()
+                                                  End Sub
                         End Sub)
                     Kweek.btnAfdruk.PerformClick()
                     Kweek.Close()
@@ -262,6 +267,24 @@ Public Class KweekTests
                 Threading.Thread.Sleep(200)
             Next
             Assert.Matches("26-500001 Duivin\s+01-03-26 26-500002 Duiver", Tekst)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PreviousOnAFreshFormLeavesItEmptyAndNextStillFindsTheFirst()
+        Using Hoofdmenu = NieuweDataMap()
+            Sql("insert into kweek (nummer) values ('00010')")
+            Dim Getoond As String = ""
+            BijDialoog(Of FrmKweek)(
+                Sub(Kweek)
+                    Kweek.btnVorige.PerformClick()
+                    Getoond = Kweek.inpNummer.Tekst & "|"
+                    Kweek.btnVolgende.PerformClick()
+                    Getoond &= Kweek.inpNummer.Tekst
+                    Kweek.Close()
+                End Sub)
+            Hoofdmenu.KweekToolStripMenuItem.PerformClick()
+            Assert.Equal("|00010", Getoond)
         End Using
     End Sub
 

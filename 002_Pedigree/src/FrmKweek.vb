@@ -4,7 +4,7 @@ Public Class FrmKweek
     '   ================================
 
     Private RecordNummer As String              'Nummer van de record
-    Private Nummer As String                    'Nr van de kweek
+    Private Nummer As String = ""               'Nr van de kweek
     Private bolOpzoek As Boolean = False        'Zit de form in opzoek mode
     Private bolCreatie As Boolean = False       'Creatie van de naam
     Private NaarPDF As Boolean = True      'Printen naar Pdf

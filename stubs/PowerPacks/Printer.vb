@@ -3,13 +3,14 @@
 ' callers (Init.Printen, Etiketten, FrmAdressen, FrmKweek, FrmSnelheid), with only the members they
 ' use. Print keeps the text, page by page, at CurrentX/CurrentY (in ScaleMode units, twips by
 ' default) in the current font; EndDoc hands the pages to a System.Drawing.Printing.PrintDocument,
-' shown in a PrintPreviewDialog for PrintToPreview and sent to the default printer otherwise.
+' shown in a PrintPreviewDialog for PrintToPreview (whose Print button prints them) and sent to the default printer otherwise.
 Option Strict On
 Option Explicit On
 
 Imports System.Collections.Generic
 Imports System.Drawing
 Imports System.Drawing.Printing
+Imports System.Linq
 Imports System.Windows.Forms
 
 Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
@@ -161,14 +162,22 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
                                               e.HasMorePages = index < pages.Count
                                           End Sub
 
+                Dim printen As Action = Sub()
+                                            doc.PrintController = New StandardPrintController()
+                                            doc.Print()
+                                        End Sub
                 If PrintAction = PrintAction.PrintToPreview Then
                     Using dlg As New PrintPreviewDialog()
                         dlg.Document = doc
+                        ' Mono's preview only writes "do print here" for its Print button, the first of
+                        ' its tool bar; here that button prints the pages as a Windows preview does.
+                        For Each bar As ToolBar In dlg.Controls.OfType(Of ToolBar)()
+                            AddHandler bar.ButtonClick, Sub(s, e) If e.Button Is bar.Buttons(0) Then printen()
+                        Next
                         dlg.ShowDialog()
                     End Using
                 Else
-                    doc.PrintController = New StandardPrintController()
-                    doc.Print()
+                    printen()
                 End If
             End Using
         End Sub
