@@ -21,18 +21,6 @@ Public Class AdressenTests
         Hoofdmenu.Dispose()
     End Sub
 
-    ''' <summary>Runs Actie on the T that the menu item opens, then closes it.</summary>
-    Private Sub Open(Of T As Form)(ByVal Item As ToolStripMenuItem, ByVal Actie As Action(Of T))
-        BijDialoog(Of T)(Sub(Venster)
-                             Try
-                                 Actie(Venster)
-                             Finally
-                                 Venster.Close()
-                             End Try
-                         End Sub)
-        Item.PerformClick()
-    End Sub
-
     ''' <summary>Picks row Rij in the next FrmOpzoeken with a click; Kolommen counts the columns it shows.</summary>
     Private Shared Sub Kies(ByVal Rij As Integer)
         BijDialoog(Of FrmOpzoeken)(Sub(Z)
@@ -44,17 +32,10 @@ Public Class AdressenTests
 
     ''' <summary>Answers the next question box with the button Knop and keeps its text in Vraag.</summary>
     Private Sub Beantwoord(ByVal Knop As String)
-        Dim Klok As New Timer With {.Interval = 100, .Enabled = True}
-        AddHandler Klok.Tick, Sub()
-                                  For Each Venster As Form In Application.OpenForms
-                                      If Venster.GetType.Name = "MessageBoxForm" AndAlso Venster.Visible Then
-                                          Klok.Dispose()
-                                          Vraag = CStr(Venster.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Venster))
-                                          Venster.Controls.OfType(Of Button).First(Function(b) b.Text = Knop).PerformClick()
-                                          Return
-                                      End If
-                                  Next
-                              End Sub
+        BijVenster("MessageBoxForm", Sub(Venster)
+                                         Vraag = CStr(Venster.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Venster))
+                                         Venster.Controls.OfType(Of Button).First(Function(b) b.Text = Knop).PerformClick()
+                                     End Sub)
     End Sub
 
     Private Shared Function Namen(ByVal Sql As String) As String
@@ -339,15 +320,10 @@ Public Class AdressenTests
                 S.Dg.Focus()
                 S.Dg.CurrentCell = S.Dg(0, 0)
                 S.Dg.EditingControl.Text = "10.00"
-                ' A real click: its mouse-down and mouse-up wait in the queue together.
-                Dim Punt As Point = S.btnEinde.PointToScreen(New Point(10, 10))
-                Shell("xdotool mousemove " & Punt.X & " " & Punt.Y & " click 1", AppWinStyle.Hide, True)
-                Dim Klok As New Timer With {.Interval = 3000, .Enabled = True}
-                AddHandler Klok.Tick, Sub()
-                                          Klok.Dispose()
-                                          BlijftOpen = True
-                                          S.Close()
-                                      End Sub
+                EchteKlik(S.btnEinde, New Point(10, 10), Sub()
+                                                             BlijftOpen = True
+                                                             S.Close()
+                                                         End Sub)
             End Sub)
         Open(Of FrmAdressen)(Hoofdmenu.AdressenToolStripMenuItem,
             Sub(F)

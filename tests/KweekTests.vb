@@ -38,22 +38,6 @@ Public Class KweekTests
         Return Hoofdmenu
     End Function
 
-    ''' <summary>Runs Actie on the first shown window whose class has this name (MessageBoxForm, DialogForm).</summary>
-    Private Shared Sub BijVenster(ByVal Naam As String, ByVal Actie As Action(Of Form))
-        Dim Klok As New Timer With {.Interval = 100}
-        AddHandler Klok.Tick,
-            Sub()
-                For Each Venster As Form In Application.OpenForms
-                    If Venster.GetType.Name = Naam AndAlso Venster.Visible Then
-                        Klok.Stop()
-                        Actie(Venster)
-                        Return
-                    End If
-                Next
-            End Sub
-        Klok.Start()
-    End Sub
-
     ''' <summary>Answers Openen > Pedigree's ring question with Ring and its menu with choice Keuze (from 1).</summary>
     Private Shared Sub Pedigreemenu(ByVal Hoofdmenu As FrmHoofdmenu, ByVal Ring As String, ByVal Keuze As Integer)
         BijDialoog(Of NorteBex.frmInputDTBox)(
@@ -139,7 +123,7 @@ Public Class KweekTests
     Public Sub NewBreedingIsSavedWithItsDetailKeysAndTheChicksGoToDuivenAsCocksAndHens()
         Using Hoofdmenu = Stamboom()
             Sql("insert into kweek (nummer) values ('00020')")
-            BijDialoog(Of FrmKweek)(
+            Open(Of FrmKweek)(Hoofdmenu.KweekToolStripMenuItem,
                 Sub(Kweek)
                     Kweek.btnNieuw.PerformClick()
                     ' An existing number: "Nummer staat reeds", and the field is emptied.
@@ -158,9 +142,7 @@ Public Class KweekTests
                     TypRij(Kweek, 0, "010326", "200326", "26500001", "v")
                     TypRij(Kweek, 2, "010326", "200326", "26500002", "M")
                     Kweek.btnOpslaan.PerformClick()
-                    Kweek.Close()
                 End Sub)
-            Hoofdmenu.KweekToolStripMenuItem.PerformClick()
             Assert.Equal({"00020|", "00042|25-200001"}, Rijen(Sql("select nummer,vader from kweek order by nummer")))
             Assert.Equal({"00042000|01-03-26|26-500001|2", "00042002|01-03-26|26-500002|1"}, Rijen(Sql("select sleutel,gekoppeld,ringnummer,geslacht from kweekdetail order by sleutel")))
             Assert.Equal({"26-500001|2|25-200001|25-200002", "26-500002|1|25-200001|25-200002"}, Rijen(Sql("select ringnummer,geslacht,vader,moeder from duiven where ringnummer like '26-5%' order by ringnummer")))
@@ -175,7 +157,7 @@ Public Class KweekTests
                 Sql("insert into kweekdetail (sleutel,gekoppeld,ringnummer,geslacht) values ('" & Nummer & "000','01-03-26','26-6" & Nummer & "','2')")
             Next
             Dim Lijst As New List(Of String)
-            BijDialoog(Of FrmKweek)(
+            Open(Of FrmKweek)(Hoofdmenu.KweekToolStripMenuItem,
                 Sub(Kweek)
                     KiesInLijst(1)
                     Kweek.btnOpzoeken.PerformClick()
@@ -198,9 +180,7 @@ Public Class KweekTests
                     ' A new row saved without a number is dropped again.
                     Kweek.btnNieuw.PerformClick()
                     Kweek.btnOpslaan.PerformClick()
-                    Kweek.Close()
                 End Sub)
-            Hoofdmenu.KweekToolStripMenuItem.PerformClick()
             ' The number look-up lists the numbers above the one shown (00010).
             Assert.Equal({"00020", "00030"}, Lijst)
             Assert.Equal({"00010|Gewijzigd", "00030|Koppel00030"}, Rijen(Sql("select nummer,naam from kweek order by nummer")))
@@ -212,7 +192,7 @@ Public Class KweekTests
     Public Sub ParentLookUpsListCocksOrHensAboveTheRingAndTheNamePrintsThePedigree()
         Using Hoofdmenu = Stamboom()
             Dim Vaders As New List(Of String), Moeders As New List(Of String)
-            BijDialoog(Of FrmKweek)(
+            Open(Of FrmKweek)(Hoofdmenu.KweekToolStripMenuItem,
                 Sub(Kweek)
                     Kweek.btnNieuw.PerformClick()
                     Kweek.inpVader.Tekst = "25"
@@ -222,9 +202,7 @@ Public Class KweekTests
                     Kweek.btnOpzoekMoeder.PerformClick()
                     Assert.Equal("Grootmoeder", Kweek.lblMoedernaam.Text)
                     Gebruik(Kweek.lblVadernaam)
-                    Kweek.Close()
                 End Sub)
-            Hoofdmenu.KweekToolStripMenuItem.PerformClick()
             Assert.Equal({"25-200001", "26-100001"}, Vaders)
             Assert.Equal({"20-999999", "24-300004", "25-200002"}, Moeders)
             Assert.Matches("(?s)Vader Blauw.*23-400001", Geopend("25-200001Ped.pdf"))
@@ -238,25 +216,17 @@ Public Class KweekTests
             Sql("insert into kweekdetail (sleutel,gekoppeld,ringnummer,geslacht) values ('00010000','01-03-26','26-500001','2')")
             Sql("insert into kweekdetail (sleutel,gekoppeld,ringnummer,geslacht) values ('00010001','01-03-26','26-500002','1')")
             Dim Begin As Date = Now
-            BijDialoog(Of FrmKweek)(
+            Open(Of FrmKweek)(Hoofdmenu.KweekToolStripMenuItem,
                 Sub(Kweek)
                     Kweek.btnVolgende.PerformClick()
                     BijDialoog(Of PrintPreviewDialog)(
                         Sub(Voorbeeld)
                             ' The user's click on Print, the first button of the preview's tool bar.
                             Dim Balk As ToolBar = Voorbeeld.Controls.OfType(Of ToolBar).Single
-                            Dim Punt As Point = Balk.PointToScreen(Balk.Buttons(0).Rectangle.Location + New Size(10, 10))
-                            Shell("xdotool mousemove " & Punt.X & " " & Punt.Y & " click 1", AppWinStyle.Hide, True)
-                            Dim Klok As New Timer With {.Interval = 3000, .Enabled = True}
-                            AddHandler Klok.Tick, Sub()
-                                                      Klok.Dispose()
-                                                      Voorbeeld.Close()
-                                                  End Sub
+                            EchteKlik(Balk, Balk.Buttons(0).Rectangle.Location + New Size(10, 10), AddressOf Voorbeeld.Close)
                         End Sub)
                     Kweek.btnAfdruk.PerformClick()
-                    Kweek.Close()
                 End Sub)
-            Hoofdmenu.KweekToolStripMenuItem.PerformClick()
             ' CUPS-PDF writes the printed page into ~/PDF.
             Dim Tekst As String = ""
             For Poging As Integer = 1 To 150
@@ -275,15 +245,13 @@ Public Class KweekTests
         Using Hoofdmenu = NieuweDataMap()
             Sql("insert into kweek (nummer) values ('00010')")
             Dim Getoond As String = ""
-            BijDialoog(Of FrmKweek)(
+            Open(Of FrmKweek)(Hoofdmenu.KweekToolStripMenuItem,
                 Sub(Kweek)
                     Kweek.btnVorige.PerformClick()
                     Getoond = Kweek.inpNummer.Tekst & "|"
                     Kweek.btnVolgende.PerformClick()
                     Getoond &= Kweek.inpNummer.Tekst
-                    Kweek.Close()
                 End Sub)
-            Hoofdmenu.KweekToolStripMenuItem.PerformClick()
             Assert.Equal("|00010", Getoond)
         End Using
     End Sub
@@ -348,15 +316,13 @@ Public Class KweekTests
         Using Hoofdmenu = Stamboom()
             Sql("insert into kweek (nummer,vader,moeder) values ('00010','25-200001','25-200002')")
             Dim Namen As String = ""
-            BijDialoog(Of FrmKweek)(
+            Open(Of FrmKweek)(Hoofdmenu.KweekToolStripMenuItem,
                 Sub(Kweek)
                     Kweek.btnVolgende.PerformClick()
                     Namen = Kweek.lblVadernaam.Text & "|"
                     Kweek.btnNieuw.PerformClick()
                     Namen &= Kweek.lblVadernaam.Text & Kweek.lblMoedernaam.Text
-                    Kweek.Close()
                 End Sub)
-            Hoofdmenu.KweekToolStripMenuItem.PerformClick()
             Assert.Equal("Vader Blauw|", Namen)
         End Using
     End Sub
@@ -374,15 +340,13 @@ Public Class KweekTests
     Public Sub PrizesPerPigeonListTheRingsAndPrintTheChosenOnesRacesByDateAndSite()
         Using Hoofdmenu = Stamboom()
             Dim Keuzes As New List(Of String)
-            BijDialoog(Of FrmLijstPrijzenPerDuif)(
+            Open(Of FrmLijstPrijzenPerDuif)(Hoofdmenu.PrijzenPerDuifToolStripMenuItem,
                 Sub(Prijzen)
                     For Each Keuze As String In Prijzen.cbbRingnummers.Items
                         Keuzes.Add(Keuze.Replace(" ", ""))
                     Next
                     Gebruik(Prijzen.cbbRingnummers, "OnSelectionChangeCommitted")
-                    Prijzen.Close()
                 End Sub)
-            Hoofdmenu.PrijzenPerDuifToolStripMenuItem.PerformClick()
             Assert.Equal({"NL-26-100001Kampioen", "BE-25-200001VaderBlauw"}, Keuzes)
             Dim Bestand As String = Bekeken().Trim.Split(CChar(vbLf)).Last
             Assert.Contains("Prijzen__NL-26-100001", Bestand)

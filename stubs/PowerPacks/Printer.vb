@@ -3,7 +3,8 @@
 ' callers (Init.Printen, Etiketten, FrmAdressen, FrmKweek, FrmSnelheid), with only the members they
 ' use. Print keeps the text, page by page, at CurrentX/CurrentY (in ScaleMode units, twips by
 ' default) in the current font; EndDoc hands the pages to a System.Drawing.Printing.PrintDocument,
-' shown in a PrintPreviewDialog for PrintToPreview (whose Print button prints them) and sent to the default printer otherwise.
+' shown in a PrintPreviewDialog for PrintToPreview (whose Print button prints them) and sent to the
+' default printer otherwise.
 Option Strict On
 Option Explicit On
 
