@@ -262,6 +262,65 @@ Public Class AdressenTests
         Assert.Equal({1, 1}, Bladen)
     End Sub
 
+    <Fact>
+    Public Sub AListOfNinetyOneRowsAndItsClosingRuleIsOnePage()
+        For Nummer As Integer = 1 To 91
+            RunQuery("pedigree.mdb", "insert into duiven (ringnummer) values ('BE-" & (1000000 + Nummer) & "')")
+        Next
+        BijDialoog(Of FrmLijsten)(Sub(L)
+                                      L.btnAfdruk.PerformClick()
+                                      L.Close()
+                                  End Sub)
+        Hoofdmenu.DuivenToolStripMenuItem.PerformClick()
+        Assert.Equal(1, PdfTekst("lijst.pdf").Split(ChrW(12)).Length - 1)
+    End Sub
+
+    <Fact>
+    Public Sub APdfThatCannotBeWrittenIsReportedAndNotOpened()
+        AdresEnLosplaatsen()
+        RunQuery("pedigree.mdb", "insert into duiven (ringnummer) values ('BE-1000001')")
+        For Each Pdf As String In {"afstandskaart.pdf", "lijst.pdf", Pedigree.InitPedigree.Pat & "88-888888Ped.pdf"}
+            Directory.CreateDirectory(Pdf)
+        Next
+        Using Fouten As New Meldingen
+            Open(Of FrmAdressen)(Hoofdmenu.AdressenToolStripMenuItem,
+                Sub(F)
+                    Kies(0)
+                    F.btnOpzoeken.PerformClick()
+                    F.btnAfstanden.PerformClick()
+                End Sub)
+            BijDialoog(Of FrmLijsten)(Sub(L)
+                                          L.btnAfdruk.PerformClick()
+                                          L.Close()
+                                      End Sub)
+            Hoofdmenu.DuivenToolStripMenuItem.PerformClick()
+            Call New FrmAfdrukPediPal().Start("88-888888", 1)
+            Directory.Delete(Pedigree.InitPedigree.Pat & "88-888888Ped.pdf")
+            Assert.Equal(3, Fouten.Teksten.Count)
+        End Using
+        Assert.DoesNotContain(".pdf", File.ReadAllText(Viewer))
+    End Sub
+
+    <Fact>
+    Public Sub ANewEntryTakesItsOwnRowWhenAnOldPlaceholderIsLeft()
+        RunQuery("pedigree.mdb", "insert into adres (naam) values ('Vrij')")
+        RunQuery("pedigree.mdb", "insert into losplaats (naam) values ('Vrij')")
+        Open(Of FrmAdressen)(Hoofdmenu.AdressenToolStripMenuItem,
+            Sub(F)
+                F.btnNieuw.PerformClick()
+                F.inpNaam.Tekst = "Aerts An"
+                F.btnOpslaan.PerformClick()
+            End Sub)
+        Open(Of FrmLosplaatsen)(Hoofdmenu.LosplaatsenToolStripMenuItem,
+            Sub(F)
+                F.btnNieuw.PerformClick()
+                F.inpNaam.Tekst = "Noyon"
+                F.btnOpslaan.PerformClick()
+            End Sub)
+        Assert.Equal("Vrij,Aerts An", Namen("select naam from adres order by recordnummer"))
+        Assert.Equal("Vrij,Noyon", Namen("select naam from losplaats order by recordnummer"))
+    End Sub
+
     ''' <summary>Chooses Noyon in FrmSnelheid, types the times, prints the speeds and ends.</summary>
     Private Sub Snelheden(ByVal S As FrmSnelheid)
         Kies(0)
@@ -348,6 +407,11 @@ Public Class AdressenTests
         Assert.Equal("   1000.0000", UitmaakBerekeningen.BerekenSnelheid("08.00", 100000, 0, "09.40", 1, Slp, Ops, Tus, Dag, Snel))
         Assert.Equal(1000.0, Snel)
         Assert.Equal("     3000.00", UitmaakBerekeningen.BerekenSnelheid("08.00", 100000, 0, "07.50", 1, Slp, Ops, Tus, Dag, Snel))
+        ' Below 800 m a minute the time comes back, and Snel holds it as -(HHMMSS.T): 09.00000.
+        Assert.Equal("   09.0000,0", UitmaakBerekeningen.BerekenSnelheid("08.00", 10000, 10000, "09.00", 1, Slp, Ops, Tus, Dag, Snel))
+        Assert.Equal(-90000.0, Snel)
+        ' A rubber ring of one to four characters fills the previous four; other entries are refused.
+        Assert.Equal({"0009", "", ""}, {UitmaakBerekeningen.VulGummiRing("9"), UitmaakBerekeningen.VulGummiRing(""), UitmaakBerekeningen.VulGummiRing("12345")})
 
         ' A new entry's placeholder is found whatever its case and trailing spaces.
         RunQuery("pedigree.mdb", "insert into losplaats (naam) values ('VRIJ  ')")

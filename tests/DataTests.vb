@@ -106,6 +106,23 @@ Public Class DataTests
         Assert.Contains("Etiket 17", Bladen(1))
     End Sub
 
+    <Fact>
+    Public Sub TheTableViewsWritersKeepOldDatesAndNameTheSchemaAsTheData()
+        Dim Tafel As New DataTable
+        Tafel.Columns.Add("geboren", GetType(Date))
+        Tafel.Rows.Add(#5/1/1850#)
+        Pedigree.AccessWriter.SaveDataTableToMdb(Tafel, Path.GetFullPath("tafel.mdb"), "Tafel")
+        Assert.Equal(#5/1/1850#, CDate(RunQuery("tafel.mdb", "select geboren from Tafel").Rows(0)(0)))
+        Pedigree.DataTableToXmlBasic.WriteDataTableToXml(Tafel, Path.GetFullPath("tafel.xml"), True)
+        Assert.Contains("name=""Transacties""", File.ReadAllText("tafel.xsd"))
+    End Sub
+
+    <Fact>
+    Public Sub MbfKeepsZeroAndOne()
+        Dim Mbf As New Pedigree.MBF
+        Assert.Equal({0!, 1.0!}, {Mbf.CVS(Mbf.MKS(0)), Mbf.CVS(Mbf.MKS(1))})
+    End Sub
+
 End Class
 
 ''' <summary>

@@ -123,6 +123,8 @@ Public Class KweekTests
     Public Sub NewBreedingIsSavedWithItsDetailKeysAndTheChicksGoToDuivenAsCocksAndHens()
         Using Hoofdmenu = Stamboom()
             Sql("insert into kweek (nummer) values ('00020')")
+            ' A placeholder left by an earlier Creatie that was never saved.
+            Sql("insert into kweek (nummer) values ('Vrij')")
             Open(Of FrmKweek)(Hoofdmenu.KweekToolStripMenuItem,
                 Sub(Kweek)
                     Kweek.btnNieuw.PerformClick()
@@ -143,7 +145,7 @@ Public Class KweekTests
                     TypRij(Kweek, 2, "010326", "200326", "26500002", "M")
                     Kweek.btnOpslaan.PerformClick()
                 End Sub)
-            Assert.Equal({"00020|", "00042|25-200001"}, Rijen(Sql("select nummer,vader from kweek order by nummer")))
+            Assert.Equal({"00020|", "Vrij|", "00042|25-200001"}, Rijen(Sql("select nummer,vader from kweek order by recordnummer")))
             Assert.Equal({"00042000|01-03-26|26-500001|2", "00042002|01-03-26|26-500002|1"}, Rijen(Sql("select sleutel,gekoppeld,ringnummer,geslacht from kweekdetail order by sleutel")))
             Assert.Equal({"26-500001|2|25-200001|25-200002", "26-500002|1|25-200001|25-200002"}, Rijen(Sql("select ringnummer,geslacht,vader,moeder from duiven where ringnummer like '26-5%' order by ringnummer")))
         End Using
@@ -325,6 +327,13 @@ Public Class KweekTests
                 End Sub)
             Assert.Equal("Vader Blauw|", Namen)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheTextCardKeepsEachLineInItsPlace()
+        Dim Tekst As String = Space(40) & "Tweede lijn"
+        BijDialoog(Of FrmKaart)(Sub(Kaart) Kaart.btnOK.PerformClick())
+        Assert.Equal(Tekst, New FrmKaart().start(Tekst, True))
     End Sub
 
     <Fact>

@@ -80,9 +80,15 @@ Public Class NorteBexTests
     <Fact>
     Public Sub MenusReturnTheChosenNumberOrNoneWhenClosed()
         Dim Menu As New MenuDll With {.Menu = "Nieuw,Wijzigen,Einde", .MenuKeuzeVragen = True}
-        Omgeving.BijDialoog(Of FrmMenuMidden)(Sub(Frm) CType(Frm.panKnoppen.Controls(1), Button).PerformClick())
+        Dim Leesbaar As Boolean
+        Omgeving.BijDialoog(Of FrmMenuMidden)(Sub(Frm)
+                                                  ' Without colours set, the text differs from the background.
+                                                  Leesbaar = Frm.ForeColor <> Frm.BackColor
+                                                  CType(Frm.panKnoppen.Controls(1), Button).PerformClick()
+                                              End Sub)
         Menu.SchermMenuMidden(Menu)
         Assert.Equal(2S, Menu.MenuKeuze)
+        Assert.True(Leesbaar)
         Omgeving.BijDialoog(Of FrmMenuOnder)(Sub(Frm) Frm.Close())
         Menu.SchermMenuOnder(Menu)
         Assert.Equal(0S, Menu.MenuKeuze)

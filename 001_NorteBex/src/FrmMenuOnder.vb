@@ -48,10 +48,7 @@ Public Class FrmMenuOnder
         If Kol > AantalKeuzes Then Kol = AantalKeuzes
 
         BackColor = DataMn.MenuBackColor
-        ' An unset fore colour comes back from MenuDll as the button face colour (&H8000000F),
-        ' which would hide the text: the normal text colour is used then.
         ForeColor = DataMn.MenuForeColor
-        If ColorTranslator.ToOle(ForeColor) = &H8000000F Then ForeColor = SystemColors.ControlText
         If DataMn.MenuNaam & "" <> "" Then Text = DataMn.MenuNaam
         lblMenuNaam.Text = DataMn.MenuNaam & ""
         MetNaam = lblMenuNaam.Text <> ""

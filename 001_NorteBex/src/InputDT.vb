@@ -345,6 +345,9 @@ Public Class InputDT
     End Sub
 
     Private Sub txt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt.LostFocus
+        ' The mouse-down of a click into the field comes after its Enter: that click is forgotten
+        ' here, so a later entry by the keyboard places the caret again.
+        FocusViaMuis = False
         RaiseEvent TekstLostFocus()
     End Sub
 
@@ -430,7 +433,7 @@ Public Class InputDT
                 txt.SelectionStart = Len(RTrim(txt.Text))
             End If
         End If
-        ' Cleared on every entry so that one click affects only the entry that follows it.
+        ' Cleared on every entry, and again when the field loses the focus.
         FocusViaMuis = False
     End Sub
 

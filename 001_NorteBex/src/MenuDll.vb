@@ -69,9 +69,9 @@ Public Class MenuDll
         Get
             Dim KleurWaarde As System.Drawing.Color
             KleurWaarde = System.Drawing.ColorTranslator.FromOle(m_MenuForeColor)
-            ' Same rule as the back colour, with the same fallback value.
+            ' Same rule as the back colour, with the button text colour as the fallback value.
             If System.Drawing.ColorTranslator.ToOle(KleurWaarde) = 0 Then
-                KleurWaarde = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                KleurWaarde = System.Drawing.ColorTranslator.FromOle(&H80000012)
             End If
             Return KleurWaarde
         End Get

@@ -148,6 +148,7 @@ Public Class Teken
         ' CInt(2.5) = 2.
         Me.Height = CInt(m_LijnDikte / 2 + 1)
         Graphic.Dispose()
+        objPen.Dispose()
     End Sub
 
     Private Sub TekenLijnVerticaal()
@@ -164,6 +165,7 @@ Public Class Teken
         ' = 2.
         Me.Width = CInt((m_LijnDikte / 2))
         Graphic.Dispose()
+        objPen.Dispose()
     End Sub
 
     Private Sub TekenRechthoek()
@@ -180,6 +182,8 @@ Public Class Teken
         Graphic.FillRectangle(objBrush, Vierkant)
         Graphic.DrawRectangle(objPen, Vierkant)
         Graphic.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
 
     Private Sub TekenCirkel()
@@ -195,18 +199,21 @@ Public Class Teken
         Graphic.FillEllipse(objBrush, Cirkel)
         Graphic.DrawEllipse(objPen, Cirkel)
         Graphic.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
 
     Private Sub TekenPijlRechts()
-        ' The capped thickness is stored back into m_LijnDikte.
-        If (m_LijnDikte > 1) Then
-            m_LijnDikte = 1
+        ' The arrows and the star are outlined at most 1 wide; LijnDikte keeps its value.
+        Dim Dikte As Int16 = m_LijnDikte
+        If (Dikte > 1) Then
+            Dikte = 1
         End If
         Dim Breedte As Integer = Me.Width - 2
         Dim Hoogte As Integer = Me.Height - 2
 
         Dim Graphic As Graphics = Me.CreateGraphics
-        Dim objPen As New Pen(m_LijnColor, m_LijnDikte)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
         Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The shaft spans a quarter to three quarters of the height and the head starts at 3/5 of
         ' the width, e.g. 102x82 gives (0,20),(60,20),(60,0),(100,40),(60,80),(60,60),(0,60).
@@ -214,34 +221,40 @@ Public Class Teken
         Graphic.FillPolygon(objBrush, Pijl)
         Graphic.DrawPolygon(objPen, Pijl)
         Graphic.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
 
     Private Sub TekenPijlLinks()
-        If (m_LijnDikte > 1) Then
-            m_LijnDikte = 1
+        Dim Dikte As Int16 = m_LijnDikte
+        If (Dikte > 1) Then
+            Dikte = 1
         End If
         Dim Breedte As Integer = Me.Width - 2
         Dim Hoogte As Integer = Me.Height - 2
 
         Dim Graphic As Graphics = Me.CreateGraphics
-        Dim objPen As New Pen(m_LijnColor, m_LijnDikte)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
         Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' This mirrors the right arrow, with the head ending at 2/5 of the width.
         Dim Pijl() As PointF = New PointF() {New Point(0, CInt(Hoogte / 2)), New Point(CInt((Breedte / 5) * 2), 0), New Point(CInt((Breedte / 5) * 2), CInt(Hoogte / 4)), New Point(Breedte, CInt(Hoogte / 4)), New Point(Breedte, CInt((Hoogte / 4) * 3)), New Point(CInt((Breedte / 5) * 2), CInt((Hoogte / 4) * 3)), New Point(CInt((Breedte / 5) * 2), Hoogte)}
         Graphic.FillPolygon(objBrush, Pijl)
         Graphic.DrawPolygon(objPen, Pijl)
         Graphic.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
 
     Private Sub TekenPijlOmhoog()
-        If (m_LijnDikte > 1) Then
-            m_LijnDikte = 1
+        Dim Dikte As Int16 = m_LijnDikte
+        If (Dikte > 1) Then
+            Dikte = 1
         End If
         Dim Breedte As Integer = Me.Width - 2
         Dim Hoogte As Integer = Me.Height - 2
 
         Dim Graphic As Graphics = Me.CreateGraphics
-        Dim objPen As New Pen(m_LijnColor, m_LijnDikte)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
         Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The head runs from the top to 2/5 of the height, and the shaft spans a quarter to three
         ' quarters of the width.
@@ -249,28 +262,34 @@ Public Class Teken
         Graphic.FillPolygon(objBrush, Pijl)
         Graphic.DrawPolygon(objPen, Pijl)
         Graphic.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
 
     Private Sub TekenPijlOmlaag()
-        If (m_LijnDikte > 1) Then
-            m_LijnDikte = 1
+        Dim Dikte As Int16 = m_LijnDikte
+        If (Dikte > 1) Then
+            Dikte = 1
         End If
         Dim Breedte As Integer = Me.Width - 2
         Dim Hoogte As Integer = Me.Height - 2
 
         Dim Graphic As Graphics = Me.CreateGraphics
-        Dim objPen As New Pen(m_LijnColor, m_LijnDikte)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
         Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The head runs from 3/5 of the height to the bottom.
         Dim Pijl() As PointF = New PointF() {New Point(0, CInt((Hoogte / 5) * 3)), New Point(CInt(Breedte / 2), Hoogte), New Point(Breedte, CInt((Hoogte / 5) * 3)), New Point(CInt((Breedte / 4) * 3), CInt((Hoogte / 5) * 3)), New Point(CInt((Breedte / 4) * 3), 0), New Point(CInt((Breedte / 4)), 0), New Point(CInt((Breedte / 4)), CInt((Hoogte / 5) * 3))}
         Graphic.FillPolygon(objBrush, Pijl)
         Graphic.DrawPolygon(objPen, Pijl)
         Graphic.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
 
     Private Sub TekenSter()
-        If (m_LijnDikte > 1) Then
-            m_LijnDikte = 1
+        Dim Dikte As Int16 = m_LijnDikte
+        If (Dikte > 1) Then
+            Dikte = 1
         End If
         Dim StartLocPoX As Integer = 0
         Dim StartLocPoY As Integer = 0
@@ -278,7 +297,7 @@ Public Class Teken
         Dim Hoogte As Integer = Me.Height - 2
 
         Dim Graphic As Graphics = Me.CreateGraphics
-        Dim objPen As New Pen(m_LijnColor, m_LijnDikte)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
         Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The ten points alternate between outer tips and inner corners, starting at the left tip
         ' on a third of the height.
@@ -298,6 +317,8 @@ Public Class Teken
         Graphic.FillPolygon(objBrush, Ster)
         Graphic.DrawPolygon(objPen, Ster)
         Graphic.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
 #End Region
 

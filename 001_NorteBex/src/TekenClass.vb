@@ -109,6 +109,7 @@ Public Class TekenClass
         Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
         g.DrawLine(dtFighterPen, mLinks, mTop, mWijd, mHoogte)
         g.Dispose()
+        dtFighterPen.Dispose()
     End Sub
     Private Sub TekenRechthoek(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
         Dim g As Graphics = sender.CreateGraphics
@@ -119,6 +120,8 @@ Public Class TekenClass
         g.FillRectangle(dtFighterBrush, r)
         g.DrawRectangle(dtFighterPen, r)
         g.Dispose()
+        dtFighterPen.Dispose()
+        dtFighterBrush.Dispose()
     End Sub
     Private Sub TekenCirkel(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
         Dim g As Graphics = sender.CreateGraphics
@@ -130,15 +133,18 @@ Public Class TekenClass
         g.FillEllipse(dtFighterBrush, r)
         g.DrawEllipse(dtFighterPen, r)
         g.Dispose()
+        dtFighterPen.Dispose()
+        dtFighterBrush.Dispose()
     End Sub
     Private Sub TekenPijlrechts(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
-        ' This clamp to 1 is stored in the field, so a thicker pen set earlier is lost for all
-        ' later shapes as well. The same holds for the other arrows and the star.
-        If m_LijnDikte > 1 Then
-            m_LijnDikte = 1
+        ' The arrows and the star are outlined at most 1 wide. The clamp is kept local, so LijnDikte
+        ' keeps its value for later shapes.
+        Dim Dikte As Single = m_LijnDikte
+        If Dikte > 1 Then
+            Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
+        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
         Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
         ' The shaft runs from the left edge between quarter and three-quarter height, the head
         ' starts at 3/5 of the width, and the tip is at the right edge, half height. A box of 0,
@@ -159,13 +165,16 @@ Public Class TekenClass
         g.FillPolygon(dtFighterBrush, pts)
         g.DrawPolygon(dtFighterPen, pts)
         g.Dispose()
+        dtFighterPen.Dispose()
+        dtFighterBrush.Dispose()
     End Sub
     Private Sub TekenPijlLinks(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
-        If m_LijnDikte > 1 Then
-            m_LijnDikte = 1
+        Dim Dikte As Single = m_LijnDikte
+        If Dikte > 1 Then
+            Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
+        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
         Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
         ' This mirrors the right arrow: the tip is at the left edge, half height, and the head
         ' ends at 2/5 of the width.
@@ -181,13 +190,16 @@ Public Class TekenClass
         g.FillPolygon(dtFighterBrush, pts)
         g.DrawPolygon(dtFighterPen, pts)
         g.Dispose()
+        dtFighterPen.Dispose()
+        dtFighterBrush.Dispose()
     End Sub
     Private Sub TekenPijlOmhoog(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
-        If m_LijnDikte > 1 Then
-            m_LijnDikte = 1
+        Dim Dikte As Single = m_LijnDikte
+        If Dikte > 1 Then
+            Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
+        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
         Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
         ' The tip is at the top centre, the head's base at 2/5 of the height, and the shaft lies
         ' between a quarter and three quarters of the width.
@@ -203,13 +215,16 @@ Public Class TekenClass
         g.FillPolygon(dtFighterBrush, pts)
         g.DrawPolygon(dtFighterPen, pts)
         g.Dispose()
+        dtFighterPen.Dispose()
+        dtFighterBrush.Dispose()
     End Sub
     Private Sub TekenPijlOmlaag(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
-        If m_LijnDikte > 1 Then
-            m_LijnDikte = 1
+        Dim Dikte As Single = m_LijnDikte
+        If Dikte > 1 Then
+            Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
+        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
         Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
         ' The tip is at the bottom centre and the head's base at 3/5 of the height.
         Dim pts() As PointF = {New Point(CInt(mLinks), _
@@ -224,14 +239,17 @@ Public Class TekenClass
         g.FillPolygon(dtFighterBrush, pts)
         g.DrawPolygon(dtFighterPen, pts)
         g.Dispose()
+        dtFighterPen.Dispose()
+        dtFighterBrush.Dispose()
     End Sub
 
     Private Sub TekenSter(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
-        If m_LijnDikte > 1 Then
-            m_LijnDikte = 1
+        Dim Dikte As Single = m_LijnDikte
+        If Dikte > 1 Then
+            Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
+        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
         Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
         ' Ten points: the top tip at half width, the side arms at 1/3 height, and the lower tips
         ' at 1/8 and 7/8 of the width on the bottom edge. The polygon closes back to the first
@@ -251,6 +269,8 @@ Public Class TekenClass
         g.FillPolygon(dtFighterBrush, pts)
         g.DrawPolygon(dtFighterPen, pts)
         g.Dispose()
+        dtFighterPen.Dispose()
+        dtFighterBrush.Dispose()
     End Sub
     ''' <summary>
     ''' A size of 0 becomes 10. The default FontStyle is 0, which is Regular. The text's top-left
@@ -263,5 +283,7 @@ Public Class TekenClass
         Dim dtFighterBrush As New SolidBrush(vFontKleur)
         g.DrawString(vStr, aFont, dtFighterBrush, vLinks, vTop)
         g.Dispose()
+        dtFighterBrush.Dispose()
+        aFont.Dispose()
     End Sub
 End Class

@@ -23,7 +23,8 @@ Module CreateMDBbestanden
         End If
 
         lCat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source = " & DataBestand)
-
+        ' Create leaves its connection open.
+        lCat.ActiveConnection.Close()
         lCat = Nothing
 
         ' The parameter table has to exist before CreateRecordParamet opens it and adds the

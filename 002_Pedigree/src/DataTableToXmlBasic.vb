@@ -17,6 +17,9 @@ Module DataTableToXmlBasic
 
         Dim dir = IO.Path.GetDirectoryName(xmlPath)
         If Not String.IsNullOrEmpty(dir) AndAlso Not Directory.Exists(dir) Then Directory.CreateDirectory(dir)
+        ' Zet de naam, voor het schema en de data.
+        ' Element-namen worden auto-geëscaped; héél rare header-namen kunnen problemen geven.
+        dt.TableName = "Transacties"
         ' Optioneel schema wegschrijven (naam gelijk aan data, .xsd)
         If includeSchema Then
             ' The schema goes beside the data with the same base name, so data.xml gives data.xsd.
@@ -26,9 +29,6 @@ Module DataTableToXmlBasic
         End If
 
         Dim mode = If(includeSchema, XmlWriteMode.WriteSchema, XmlWriteMode.IgnoreSchema)
-        ' Zet de naam.
-        ' Element-namen worden auto-geëscaped; héél rare header-namen kunnen problemen geven.
-        dt.TableName = "Transacties"
 
         dt.WriteXml(xmlPath, mode)
     End Sub

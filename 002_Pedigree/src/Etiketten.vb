@@ -11,7 +11,7 @@ Module Etiketten
 
     Private EtikAantal As Integer
     Private OldFont As String
-    Private OldFontSize As Integer
+    Private OldFontSize As Single
     Private OldPaperSize As Integer
     Private OldScaleMode As Integer
     Private OldFontBold As Boolean
@@ -71,7 +71,7 @@ Module Etiketten
 
     Public Sub EtikInitBegin(ByVal Soort As Integer, ByVal vFontsize As Double())
         OldFont = Printer.FontName
-        OldFontSize = CInt(Printer.FontSize)
+        OldFontSize = Printer.FontSize
         OldFontBold = Printer.FontBold
         OldPaperSize = Printer.PaperSize
         OldScaleMode = Printer.ScaleMode

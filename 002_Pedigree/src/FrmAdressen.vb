@@ -186,10 +186,10 @@ Public Class FrmAdressen
         Dim sql As String = ""
         Dim dt As System.Data.DataTable
         ' A placeholder row named 'Vrij' is inserted and found again by that name to learn its
-        ' number. Only one such row should exist at a time, because the first match is taken.
+        ' number, the highest of such rows: one left by an earlier, unsaved entry has a lower one.
         sql = "insert into Adres  (naam) values('Vrij')"
         Pedigree.Init.RunQuery(DataBestand, sql, False, Nothing)
-        dt = Pedigree.Init.RunQuery(DataBestand, "select recordnummer,naam from Adres where naam = 'Vrij'", False, Nothing)
+        dt = Pedigree.Init.RunQuery(DataBestand, "select recordnummer,naam from Adres where naam = 'Vrij' order by recordnummer desc", False, Nothing)
         RecordNummer = dt.Rows(0).Item("recordnummer").ToString
         dt = Nothing
     End Sub
@@ -431,12 +431,12 @@ Public Class FrmAdressen
             Else
                 Try
                     ' The name is relative, so the file goes to the current working directory and
-                    ' is opened from there with its associated viewer.
+                    ' is opened from there with its associated viewer, only once it is written.
                     PDFDocument.Draw("afstandskaart.pdf")
+                    System.Diagnostics.Process.Start("afstandskaart.pdf")
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
-                System.Diagnostics.Process.Start("afstandskaart.pdf")
             End If
 
         End If

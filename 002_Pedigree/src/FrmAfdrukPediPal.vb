@@ -83,11 +83,11 @@ Public Class FrmAfdrukPediPal
             vBestand = Trim(InitPedigree.Pat & Init.GoedeBestandsnaam(RingnummerDuif, False)) & "Ped.pdf"
             Try
                 PDFDocument.Draw(vBestand)
+                ' Opens the PDF with the program Windows associates with .pdf, once it is written.
+                System.Diagnostics.Process.Start(vBestand)
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
-            ' Opens the PDF with the program Windows associates with .pdf.
-            System.Diagnostics.Process.Start(vBestand)
         End If
 
     End Sub
@@ -102,10 +102,10 @@ Public Class FrmAfdrukPediPal
             vBestand = Trim(InitPedigree.Pat & Init.GoedeBestandsnaam(RingnummerDuif, False)) & "Pal.pdf"
             Try
                 PDFDocument.Draw(vBestand)
+                System.Diagnostics.Process.Start(vBestand)
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
-            System.Diagnostics.Process.Start(vBestand)
         End If
 
     End Sub
@@ -123,10 +123,10 @@ Public Class FrmAfdrukPediPal
             vBestand = Trim(InitPedigree.Pat & Init.GoedeBestandsnaam(RingnummerDuif, False)) & "PedPal.pdf"
             Try
                 PDFDocument.Draw(vBestand)
+                System.Diagnostics.Process.Start(vBestand)
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
-            System.Diagnostics.Process.Start(vBestand)
         End If
 
     End Sub
@@ -140,10 +140,10 @@ Public Class FrmAfdrukPediPal
             vBestand = Trim(InitPedigree.Pat & Init.GoedeBestandsnaam(RingnummerDuif, False)) & "Fiche.pdf"
             Try
                 PDFDocument.Draw(vBestand)
+                System.Diagnostics.Process.Start(vBestand)
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
-            System.Diagnostics.Process.Start(vBestand)
         End If
     End Sub
     Private Sub MaakXML()

@@ -42,18 +42,24 @@ Public Class FrmExportImportDuiven
 
     Private Sub btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
         ' This is set before the work starts because DoEvents in the loops lets close requests
-        ' through. The Closing handler then refuses them until the flag is cleared below.
+        ' through. The Closing handler then refuses them until the flag is cleared below, also
+        ' after an error. Start stays disabled meanwhile, so DoEvents cannot start a second run.
         NietSluiten = True
+        btnStart.Enabled = False
         pbrVoortgang.Value = 0
         pbrVoortgang.Visible = True
-        If Wat = 1 Then
-            Export()
-        Else
-            Import()
-        End If
-        pbrVoortgang.Value = 0
-        pbrVoortgang.Visible = False
-        NietSluiten = False
+        Try
+            If Wat = 1 Then
+                Export()
+            Else
+                Import()
+            End If
+        Finally
+            pbrVoortgang.Value = 0
+            pbrVoortgang.Visible = False
+            NietSluiten = False
+            btnStart.Enabled = True
+        End Try
     End Sub
 
     Private Sub Export()

@@ -53,7 +53,7 @@ Partial Public Class FrmHoofdmenu
         ' Every RunQuery call here is passed xPedig, so the afstamming, duiven and stamtekst
         ' tables in the SQL are read from that file. Only rst writes, and it writes through xConn.
         xTable = RunQuery(xPedig, xSQL, False, Nothing)
-        If xTable Is Nothing Then Exit Sub
+        If xTable Is Nothing Then rst.Close() : xConn.Close() : Exit Sub
         xLast = ""
         For xx = 0 To xTable.Rows.Count - 1
             xDuiver = xTable.Rows(xx).Item("duiver").ToString

@@ -18,8 +18,9 @@ Public Class FrmKaart
         inpTekst(1).Focus()
 
         Me.ShowDialog()
-        ' Without OK, Tekst still holds the input padded to 800, and it is returned trimmed.
-        Return Trim(Tekst)
+        ' Without OK, Tekst still holds the input padded to 800. Only the end is trimmed, so every
+        ' line keeps its place.
+        Return RTrim(Tekst)
     End Function
 
     Private Sub maakscherm()

@@ -285,8 +285,9 @@ Public Class FrmKweek
         _cmd = "insert into kweek (Nummer) values('Vrij')"
         Pedigree.Init.RunQuery(DataBestand, _cmd, False, Nothing)
 
-        dt = Pedigree.Init.RunQuery(DataBestand, "select recordnummer,Nummer from kweek where Nummer = 'Vrij'", False, Nothing)
-        ' The first row with the placeholder number supplies RecordNummer.
+        dt = Pedigree.Init.RunQuery(DataBestand, "select recordnummer,Nummer from kweek where Nummer = 'Vrij' order by recordnummer desc", False, Nothing)
+        ' The highest row with the placeholder number supplies RecordNummer: a placeholder left by
+        ' an earlier, unsaved entry has a lower one.
         RecordNummer = dt.Rows(0).Item("recordnummer").ToString
         dt = Nothing
     End Sub

@@ -258,12 +258,13 @@ Public Class FrmLijsten : Inherits System.Windows.Forms.Form
     If gedrukt Then
       PrintOnderkant()
       Try
-        PDFDocument.Pages.Add(MyPage)
+        ' A closing rule that filled the page has added it already.
+        If LijnTeller <> 0 Then PDFDocument.Pages.Add(MyPage)
         PDFDocument.Draw("lijst.pdf")
-
+        Process.Start("lijst.pdf")
       Catch ex As Exception
+        MsgBox(ex.Message)
       End Try
-      Process.Start("lijst.pdf")
     End If
   End Sub
   Private Sub InitGrid()
@@ -341,6 +342,12 @@ Public Class FrmLijsten : Inherits System.Windows.Forms.Form
     OpzoekSQL = OpzoekSQL & "order by " & Veldnaam
 
     dg.DataSource = RunQuery(DataBestand, OpzoekSQL, False, Nothing)
+    ' The new binding makes new columns: titles, alignments and hidden columns are set again.
+    For t As Int16 = 0 To dg.ColumnCount - 1
+      If PT(t + 1) <> "" Then dg.Columns(t).HeaderText = Trim(PT(t + 1))
+      If AC(t + 1) = "R" Then dg.Columns(t).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+      dg.Columns(t).Visible = chkList.GetItemChecked(t + 1)
+    Next
     AutoNummering()
 
   End Sub

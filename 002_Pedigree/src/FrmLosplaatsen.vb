@@ -126,12 +126,12 @@ Public Class FrmLosplaatsen
         End If
 
         Query = "update losplaats set "
-        Query = Query & "naam='" & inpNaam.Tekst.Replace("'", "''") & "',"
-        Query = Query & "wgs1='" & inpWgs1.Tekst.Replace("'", "''") & "',"
-        Query = Query & "wgs2='" & inpWgs2.Tekst.Replace("'", "''") & "',"
-        Query = Query & "basis='" & inpBasis.Tekst & "' "
+        Query = Query & "naam=?,"
+        Query = Query & "wgs1=?,"
+        Query = Query & "wgs2=?,"
+        Query = Query & "basis=? "
         Query = Query & "where recordnummer =" & vRecordNummer & " "
-        Pedigree.Init.RunQuery(DataBestand, Query, False, Nothing)
+        Pedigree.Init.RunQuery(DataBestand, Query, False, Nothing, {inpNaam.Tekst, inpWgs1.Tekst, inpWgs2.Tekst, inpBasis.Tekst})
 
     End Sub
     Private Sub SchrijfNieuweLosplaats()
@@ -143,8 +143,9 @@ Public Class FrmLosplaatsen
         Pedigree.Init.RunQuery(DataBestand, Query, False, Nothing)
 
         'lees recordnummer
-        Dim lRecordset As DataTable = Pedigree.Init.RunQuery(DataBestand, "select recordnummer,naam from losplaats where naam = 'Vrij'", False, Nothing)
-        ' The new number is taken from the first row returned with the placeholder name.
+        Dim lRecordset As DataTable = Pedigree.Init.RunQuery(DataBestand, "select recordnummer,naam from losplaats where naam = 'Vrij' order by recordnummer desc", False, Nothing)
+        ' The new number is the highest with the placeholder name: a placeholder left by an
+        ' earlier, unsaved entry has a lower one.
         RecordNummer = lRecordset.Rows(0)("recordnummer").ToString
         lRecordset = Nothing
 

@@ -27,7 +27,7 @@ Public Class FrmOpzoeken
             For I As Integer = 0 To dg.RowCount - 1
                 ' KeyNr is 1-based. The first row whose key starts with ZoekKey, ignoring case,
                 ' becomes current.
-                If UCase(Strings.Left(dg.Item(KeyNr - 1, I).Value, Len(ZoekKey))) = UCase(ZoekKey) Then
+                If UCase(Strings.Left(dg.Item(KeyNr - 1, I).Value.ToString, Len(ZoekKey))) = UCase(ZoekKey) Then
 
                     dg.CurrentCell = dg.Item(0, I)
                     Exit For

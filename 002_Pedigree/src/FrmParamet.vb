@@ -604,7 +604,7 @@ Public Class FrmParamet
 
                 e.DrawFocusRectangle()
             Else
-                e.Graphics.DrawString(CStr(sender.Items(e.Index)), Me.cmbBoxkleurMannelijk.Font, New SolidBrush(Color.Black), e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString(CStr(sender.Items(e.Index)), Me.cmbBoxkleurMannelijk.Font, Brushes.Black, e.Bounds.X, e.Bounds.Y)
             End If
         End If
     End Sub

@@ -31,10 +31,9 @@ Public Class FrmSelecteerFoto
         dia.RestoreDirectory = True
         dia.Filter = "(foto)|*.jpg;*.jpeg;*.bmp"
         dia.ShowDialog()
-        ' A cancelled file dialog gives "", which overwrites any earlier pick. The Trim check
-        ' keeps Load from running on it.
-        Filenaam = dia.FileName
-        If Filenaam.Trim <> "" Then : picFoto.Load(Filenaam) : End If
+        ' A cancelled file dialog gives "", which leaves any earlier pick in place.
+        If dia.FileName.Trim <> "" Then : Filenaam = dia.FileName : picFoto.Load(Filenaam) : End If
+        dia.Dispose()
     End Sub
 
     Private Sub btnAnnuleren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnuleren.Click

@@ -112,10 +112,11 @@ Module Init
     End Function
     ''' <summary>
     ''' Returns Nothing for empty SQL, for any non-SELECT statement and after an error; vDS is set
-    ''' only by a SELECT. Errors are shown in a dialog, not rethrown.
+    ''' only by a SELECT. Errors are shown in a dialog, not rethrown. vParameters fill the
+    ''' statement's ? markers in order.
     ''' </summary>
     Public Function RunQuery(ByRef vDatabestand As String, ByRef vStrSQL As String, Optional ByVal showData As Boolean = False,
-                            Optional ByRef vDS As DataSet = Nothing) As DataTable
+                            Optional ByRef vDS As DataSet = Nothing, Optional ByVal vParameters() As Object = Nothing) As DataTable
         Dim vTafel As DataTable = Nothing
         Dim Cmd As OleDbCommand
         Dim Cnn As OleDbConnection
@@ -130,6 +131,9 @@ Module Init
             Cnn = New OleDbConnection(str)
 
             Cmd = New OleDbCommand(vStrSQL, Cnn)
+            For Each Waarde As Object In If(vParameters, {})
+                Cmd.Parameters.Add(New OleDbParameter With {.Value = Waarde})
+            Next
             ' Statements are classed by their first six characters after trimming, ignoring case.
             If UCase(Left(Trim(vStrSQL), 6)) <> "SELECT" Then
                 Cnn.Open()
@@ -156,6 +160,8 @@ Module Init
             If Debug Then FrmLijsten.Start(vDatabestand, "", vStrSQL)
 
         Finally
+            ' After an error the connection is still set, and may still be open.
+            If Cnn IsNot Nothing Then Cnn.Close()
             Da = Nothing
             Ds = Nothing
             ' Runs in Finally, so the grid also opens after an error.
@@ -260,19 +266,22 @@ Module Init
             Next Teller
 
         End With
-        cati.Tables.Append(tbl)
+        Try
+            cati.Tables.Append(tbl)
 
-        index = New ADOX.Index
-        index.Name = "Index01"
-        index.Columns.Append("NrRecord", ADOX.DataTypeEnum.adVarWChar)
-        index.PrimaryKey = True
-        index.Unique = True
-        index.Clustered = False
-        index.IndexNulls = ADOX.AllowNullsEnum.adIndexNullsAllow
+            index = New ADOX.Index
+            index.Name = "Index01"
+            index.Columns.Append("NrRecord", ADOX.DataTypeEnum.adVarWChar)
+            index.PrimaryKey = True
+            index.Unique = True
+            index.Clustered = False
+            index.IndexNulls = ADOX.AllowNullsEnum.adIndexNullsAllow
 
-        cati.Tables(vTafelnaam).Indexes.Append(index)
-
-        cnn.Close()
+            cati.Tables(vTafelnaam).Indexes.Append(index)
+        Finally
+            ' Also after a failed append, so that the file is not left open.
+            cnn.Close()
+        End Try
         tbl = Nothing
         cati = Nothing
         cnn = Nothing

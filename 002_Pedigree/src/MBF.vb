@@ -46,6 +46,11 @@ Public Class MBF
             ws_sign = 128
         End If
         ws_mks = Chr(0) & Chr(0) & Chr(0) & Chr(0)
+        ' Zero is four zero bytes: the exponent below must not become 2.
+        If getal = 0 Then
+            MKS = ws_mks
+            Exit Function
+        End If
         ws_byte = BitConverter.GetBytes(getal)
 
         ws_temp = System.BitConverter.ToUInt32(ws_byte, 0)

@@ -191,9 +191,9 @@ Module UitmaakBerekeningen
             End If
         End If
         Out = SecondenNaarTijd(UurKorSec, Dagen)  'dag komt uit secondennaartijd
-        ' A negative Snel marks that the result is a time, not a speed.
-        Snel = -UurKorSec
         UurKorSec = -(Val(Out) * 10000) + (-240000 * Dagen)
+        ' A negative Snel marks that the result is a time, not a speed: -(Dagen * 240000 + HHMMSS.T).
+        Snel = UurKorSec
         Out = Left(Out, 7) + "," + Right(Out, 1)
         If TusSec(1) <> 0 Then
             'jullie kunnen zien dat er een snelheid opgestreken is vanwege uur = nachtstop
@@ -311,7 +311,7 @@ Module UitmaakBerekeningen
     End Function
     ''' <summary>
     ''' A 1 to 4 character entry overwrites the right end of the previous four: after 1234, entering
-    ''' 9 gives 1239.
+    ''' 9 gives 1239. A blank or longer entry is refused: the error sound and "".
     ''' </summary>
     Public Function VulGummiRing(ByRef vGummi As String) As String
         Dim pos As Short
@@ -319,6 +319,10 @@ Module UitmaakBerekeningen
         gm = Right("0000" + VorigeGummi, 4)
         nw = Trim(vGummi)
         pos = 5 - Len(Trim(vGummi))
+        If nw = "" Or pos < 1 Then
+            PlaySound(Soundcode.FOUT)
+            Return ""
+        End If
         Mid(gm, pos) = nw
         VorigeGummi = gm
         Return gm
@@ -327,7 +331,7 @@ Module UitmaakBerekeningen
     ''' <summary>
     ''' A 1 to 6 character entry overwrites the right end of the previous HHMMSS: after 143000,
     ''' entering 512 gives 143512. Hours above 23, or minutes or seconds above 59, are rejected
-    ''' without updating the previous value.
+    ''' without updating the previous value, as are a blank or longer entry.
     ''' </summary>
     Public Function VulbestatUur(ByRef vUur As String) As String
         Dim pos As Short
@@ -336,7 +340,7 @@ Module UitmaakBerekeningen
         gm = Right("000000" + VorigBestatUur, 6)
         nw = Trim(vUur)
         pos = 7 - Len(Trim(vUur))
-        If nw = "" Then
+        If nw = "" Or pos < 1 Then
             PlaySound(Soundcode.FOUT)
             Return ""
         Else

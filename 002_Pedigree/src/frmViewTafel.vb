@@ -60,12 +60,15 @@ Friend Module AccessWriter
         Try
             Dim cat As New ADOX.CatalogClass()
             DirectCast(cat, ADOX._Catalog).Create(connStr)
+            ' Create leaves its connection open.
+            cat.ActiveConnection.Close()
         Catch ex As Exception
             ' Fallback: probeer ACE (als je met .accdb werkt)
             Dim connStrAce As String = $"Provider=Microsoft.ACE.OLEDB.12.0;Data Source={mdbPath};Jet OLEDB:Engine Type=5;"
             ' If ACE fails too, its exception reaches the caller and the Jet error is dropped.
             Dim cat2 As New ADOX.CatalogClass()
             DirectCast(cat2, ADOX._Catalog).Create(connStrAce)
+            cat2.ActiveConnection.Close()
         End Try
     End Sub
 
@@ -265,12 +268,12 @@ Friend Module AccessWriter
 
                             ' Optioneel: behandel speciale waarden voor specifieke types
                             If val IsNot DBNull.Value Then
-                                ' Only columns typed Date are clamped. For example, 1/1/1800 is
-                                ' stored as 1/1/1900.
+                                ' Only columns typed Date are clamped to Jet's range, which starts at
+                                ' 1/1/100. For example, 1/1/1800 is stored as it is.
                                 If col.DataType Is GetType(Date) Then
                                     ' Zorg dat geldige datumrange blijft binnen Jet-verwachting
                                     Dim dt0 As Date = CDate(val)
-                                    If dt0 < #1/1/1900# Then dt0 = #1/1/1900#
+                                    If dt0 < #1/1/0100# Then dt0 = #1/1/0100#
                                     If dt0 > #12/31/9999# Then dt0 = #12/31/9999#
                                     val = dt0
                                 ElseIf col.DataType Is GetType(Boolean) Then

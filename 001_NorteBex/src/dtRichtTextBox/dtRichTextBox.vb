@@ -144,14 +144,14 @@ Partial Public Class dtRichTextBox
         If (newFont.ShowDialog() = DialogResult.OK) Then
             Me.SelectionFont = newFont.Font
         End If
-        newFont = Nothing
+        newFont.Dispose()
     End Sub
     Private Sub menuItem5Kleur_Click()
         Dim newcolor As ColorDialog = New ColorDialog
         If (newcolor.ShowDialog() = DialogResult.OK) Then
             Me.SelectionColor = newcolor.Color
         End If
-        newcolor = Nothing
+        newcolor.Dispose()
     End Sub
     Private Sub menuItem6Save_Click()
         Dim newFile As SaveFileDialog = New SaveFileDialog
@@ -162,7 +162,7 @@ Partial Public Class dtRichTextBox
             ' RTF.
             Me.SaveFile(newFile.FileName)
         End If
-        newFile = Nothing
+        newFile.Dispose()
     End Sub
     Private Sub menuItem7Load_Click()
         Dim newFile As OpenFileDialog = New OpenFileDialog
@@ -177,7 +177,7 @@ Partial Public Class dtRichTextBox
                 MsgBox("Bestand kan niet gelezen worden.")
             End Try
         End If
-        newFile = Nothing
+        newFile.Dispose()
     End Sub
     Private Sub menuItem8Print_Click()
         Me.PrintViaDocument()
