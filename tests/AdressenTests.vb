@@ -262,16 +262,21 @@ Public Class AdressenTests
         Assert.Equal({1, 1}, Bladen)
     End Sub
 
-    <Fact>
-    Public Sub AListOfNinetyOneRowsAndItsClosingRuleIsOnePage()
-        For Nummer As Integer = 1 To 91
-            RunQuery("pedigree.mdb", "insert into duiven (ringnummer) values ('BE-" & (1000000 + Nummer) & "')")
-        Next
+    ''' <summary>Opens Lijsten > Duiven, prints the list and closes it.</summary>
+    Private Sub DrukDuivenlijst()
         BijDialoog(Of FrmLijsten)(Sub(L)
                                       L.btnAfdruk.PerformClick()
                                       L.Close()
                                   End Sub)
         Hoofdmenu.DuivenToolStripMenuItem.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AListOfNinetyOneRowsAndItsClosingRuleIsOnePage()
+        For Nummer As Integer = 1 To 91
+            RunQuery("pedigree.mdb", "insert into duiven (ringnummer) values ('BE-" & (1000000 + Nummer) & "')")
+        Next
+        DrukDuivenlijst()
         Assert.Equal(1, PdfTekst("lijst.pdf").Split(ChrW(12)).Length - 1)
     End Sub
 
@@ -289,11 +294,7 @@ Public Class AdressenTests
                     F.btnOpzoeken.PerformClick()
                     F.btnAfstanden.PerformClick()
                 End Sub)
-            BijDialoog(Of FrmLijsten)(Sub(L)
-                                          L.btnAfdruk.PerformClick()
-                                          L.Close()
-                                      End Sub)
-            Hoofdmenu.DuivenToolStripMenuItem.PerformClick()
+            DrukDuivenlijst()
             Call New FrmAfdrukPediPal().Start("88-888888", 1)
             Directory.Delete(Pedigree.InitPedigree.Pat & "88-888888Ped.pdf")
             Assert.Equal(3, Fouten.Teksten.Count)
