@@ -106,35 +106,35 @@ Public Class TekenClass
             m_LijnDikte = 0.2
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
-        g.DrawLine(dtFighterPen, mLinks, mTop, mWijd, mHoogte)
+        Dim objPen As New Pen(m_LijnColor, m_LijnDikte)
+        g.DrawLine(objPen, mLinks, mTop, mWijd, mHoogte)
         g.Dispose()
-        dtFighterPen.Dispose()
+        objPen.Dispose()
     End Sub
     Private Sub TekenRechthoek(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
-        Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
+        Dim objPen As New Pen(m_LijnColor, m_LijnDikte)
+        Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' CInt rounds half to even, so a box given as 10.5, 0, 20.5, 5 becomes 10, 0, 20, 5.
         Dim r As New Rectangle(CInt(mLinks), CInt(mTop), CInt(mWijd), CInt(mHoogte))
-        g.FillRectangle(dtFighterBrush, r)
-        g.DrawRectangle(dtFighterPen, r)
+        g.FillRectangle(objBrush, r)
+        g.DrawRectangle(objPen, r)
         g.Dispose()
-        dtFighterPen.Dispose()
-        dtFighterBrush.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
     Private Sub TekenCirkel(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * m_LijnDikte)
-        Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
+        Dim objPen As New Pen(m_LijnColor, m_LijnDikte)
+        Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The ellipse is moved in by half the pen width on each side, so the outline stays inside
         ' the given box. With LijnDikte 1 and a box of 0, 0, 100, 50 it becomes 0, 0, 99, 49.
         Dim r As New Rectangle(CInt(mLinks + m_LijnDikte / 2), CInt(mTop + m_LijnDikte / 2), CInt(mWijd - m_LijnDikte), CInt(mHoogte - m_LijnDikte))
-        g.FillEllipse(dtFighterBrush, r)
-        g.DrawEllipse(dtFighterPen, r)
+        g.FillEllipse(objBrush, r)
+        g.DrawEllipse(objPen, r)
         g.Dispose()
-        dtFighterPen.Dispose()
-        dtFighterBrush.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
     Private Sub TekenPijlrechts(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
         ' The arrows and the star are outlined at most 1 wide. The clamp is kept local, so LijnDikte
@@ -144,8 +144,8 @@ Public Class TekenClass
             Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
-        Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
+        Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The shaft runs from the left edge between quarter and three-quarter height, the head
         ' starts at 3/5 of the width, and the tip is at the right edge, half height. A box of 0,
         ' 0, 100, 40 gives (0,10) (60,10) (60,0) (100,20) (60,40) (60,30) (0,30).
@@ -162,11 +162,11 @@ Public Class TekenClass
         ' ignore Rotate. The Graphics is new on every call, so rotations never add up.
         g.RotateTransform(m_Rotate)
         ' The fill comes before the outline so the border is painted on top of the fill's edge.
-        g.FillPolygon(dtFighterBrush, pts)
-        g.DrawPolygon(dtFighterPen, pts)
+        g.FillPolygon(objBrush, pts)
+        g.DrawPolygon(objPen, pts)
         g.Dispose()
-        dtFighterPen.Dispose()
-        dtFighterBrush.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
     Private Sub TekenPijlLinks(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
         Dim Dikte As Single = m_LijnDikte
@@ -174,8 +174,8 @@ Public Class TekenClass
             Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
-        Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
+        Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' This mirrors the right arrow: the tip is at the left edge, half height, and the head
         ' ends at 2/5 of the width.
         Dim pts() As PointF = {New Point(CInt(mLinks), _
@@ -187,11 +187,11 @@ Public Class TekenClass
                                 CInt(mHoogte / 4 * 3 + mTop)), New Point(CInt(mWijd / 5 * 2 + mLinks), _
                                 CInt(mHoogte + mTop))}
         g.RotateTransform(m_Rotate)
-        g.FillPolygon(dtFighterBrush, pts)
-        g.DrawPolygon(dtFighterPen, pts)
+        g.FillPolygon(objBrush, pts)
+        g.DrawPolygon(objPen, pts)
         g.Dispose()
-        dtFighterPen.Dispose()
-        dtFighterBrush.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
     Private Sub TekenPijlOmhoog(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
         Dim Dikte As Single = m_LijnDikte
@@ -199,8 +199,8 @@ Public Class TekenClass
             Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
-        Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
+        Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The tip is at the top centre, the head's base at 2/5 of the height, and the shaft lies
         ' between a quarter and three quarters of the width.
         Dim pts() As PointF = {New Point(CInt(mLinks), _
@@ -212,11 +212,11 @@ Public Class TekenClass
                                 CInt(mHoogte + mTop)), New Point(CInt(mWijd / 4 + mLinks), _
                                 CInt(mHoogte / 5 * 2 + mTop))}
         g.RotateTransform(m_Rotate)
-        g.FillPolygon(dtFighterBrush, pts)
-        g.DrawPolygon(dtFighterPen, pts)
+        g.FillPolygon(objBrush, pts)
+        g.DrawPolygon(objPen, pts)
         g.Dispose()
-        dtFighterPen.Dispose()
-        dtFighterBrush.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
     Private Sub TekenPijlOmlaag(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
         Dim Dikte As Single = m_LijnDikte
@@ -224,8 +224,8 @@ Public Class TekenClass
             Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
-        Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
+        Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The tip is at the bottom centre and the head's base at 3/5 of the height.
         Dim pts() As PointF = {New Point(CInt(mLinks), _
                                 CInt(mHoogte / 5 * 3 + mTop)), New Point(CInt(mWijd / 2 + mLinks), _
@@ -236,11 +236,11 @@ Public Class TekenClass
                                 CInt(mTop)), New Point(CInt(mWijd / 4 + mLinks), _
                                 CInt(mHoogte / 5 * 3 + mTop))}
         g.RotateTransform(m_Rotate)
-        g.FillPolygon(dtFighterBrush, pts)
-        g.DrawPolygon(dtFighterPen, pts)
+        g.FillPolygon(objBrush, pts)
+        g.DrawPolygon(objPen, pts)
         g.Dispose()
-        dtFighterPen.Dispose()
-        dtFighterBrush.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
 
     Private Sub TekenSter(ByVal sender As Object, ByVal mLinks As Single, ByVal mTop As Single, ByVal mWijd As Single, ByVal mHoogte As Single)
@@ -249,8 +249,8 @@ Public Class TekenClass
             Dikte = 1
         End If
         Dim g As Graphics = sender.CreateGraphics
-        Dim dtFighterPen As New Pen(m_LijnColor, 1 * Dikte)
-        Dim dtFighterBrush As New SolidBrush(m_OpvullingColor)
+        Dim objPen As New Pen(m_LijnColor, Dikte)
+        Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' Ten points: the top tip at half width, the side arms at 1/3 height, and the lower tips
         ' at 1/8 and 7/8 of the width on the bottom edge. The polygon closes back to the first
         ' point by itself.
@@ -266,11 +266,11 @@ Public Class TekenClass
                                 CInt(mHoogte + mTop)), New Point(CInt(mWijd / 4 * 1 + mLinks), _
                                 CInt(mHoogte / 5 * 3 + mTop))}
         g.RotateTransform(m_Rotate)
-        g.FillPolygon(dtFighterBrush, pts)
-        g.DrawPolygon(dtFighterPen, pts)
+        g.FillPolygon(objBrush, pts)
+        g.DrawPolygon(objPen, pts)
         g.Dispose()
-        dtFighterPen.Dispose()
-        dtFighterBrush.Dispose()
+        objPen.Dispose()
+        objBrush.Dispose()
     End Sub
     ''' <summary>
     ''' A size of 0 becomes 10. The default FontStyle is 0, which is Regular. The text's top-left
@@ -280,10 +280,10 @@ Public Class TekenClass
         If vFontSize = 0 Then vFontSize = 10
         Dim g As Graphics = sender.CreateGraphics
         Dim aFont As New Font(vFontNaam, vFontSize, vFontStyle)
-        Dim dtFighterBrush As New SolidBrush(vFontKleur)
-        g.DrawString(vStr, aFont, dtFighterBrush, vLinks, vTop)
+        Dim objBrush As New SolidBrush(vFontKleur)
+        g.DrawString(vStr, aFont, objBrush, vLinks, vTop)
         g.Dispose()
-        dtFighterBrush.Dispose()
+        objBrush.Dispose()
         aFont.Dispose()
     End Sub
 End Class
