@@ -195,7 +195,7 @@ Public Class Teken
         Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' Inset by half the pen width so the centred outline stays inside, e.g. 100x60 with
         ' thickness 4 gives Breedte 98, Hoogte 58 and the rectangle (2,2,94,54).
-        Dim Cirkel As New Rectangle(CInt(0 + (m_LijnDikte / 2)), CInt(0 + (m_LijnDikte / 2)), CInt(Breedte - m_LijnDikte), CInt(Hoogte - m_LijnDikte))
+        Dim Cirkel As New Rectangle(CInt(m_LijnDikte / 2), CInt(m_LijnDikte / 2), CInt(Breedte - m_LijnDikte), CInt(Hoogte - m_LijnDikte))
         Graphic.FillEllipse(objBrush, Cirkel)
         Graphic.DrawEllipse(objPen, Cirkel)
         Graphic.Dispose()
@@ -291,8 +291,6 @@ Public Class Teken
         If (Dikte > 1) Then
             Dikte = 1
         End If
-        Dim StartLocPoX As Integer = 0
-        Dim StartLocPoY As Integer = 0
         Dim Breedte As Integer = Me.Width - 2
         Dim Hoogte As Integer = Me.Height - 2
 
@@ -301,16 +299,16 @@ Public Class Teken
         Dim objBrush As New SolidBrush(m_OpvullingColor)
         ' The ten points alternate between outer tips and inner corners, starting at the left tip
         ' on a third of the height.
-        Dim Ster() As PointF = New PointF() {New Point(0 + StartLocPoX, CInt(Hoogte / 3 + StartLocPoY)), _
-                                           New Point(CInt(Breedte / 3 + StartLocPoX), CInt(Hoogte / 3 + StartLocPoY)), _
-                                           New Point(CInt(Breedte / 2 + StartLocPoX), 0 + StartLocPoY), _
-                                           New Point(CInt((Breedte / 3) * 2 + StartLocPoX), CInt(Hoogte / 3 + StartLocPoY)), _
-                                           New Point(Breedte + StartLocPoX, CInt(Hoogte / 3 + StartLocPoY)), _
-                                           New Point(CInt((Breedte / 4) * 3 + StartLocPoX), CInt((Hoogte / 5) * 3 + StartLocPoY)), _
-                                           New Point(CInt((Breedte / 8) * 7 + StartLocPoX), Hoogte + StartLocPoY), _
-                                           New Point(CInt(Breedte / 2 + StartLocPoX), CInt((Hoogte / 4) * 3 + StartLocPoY)), _
-                                           New Point(CInt((Breedte / 8) * 1 + StartLocPoX), Hoogte + StartLocPoY), _
-                                           New Point(CInt((Breedte / 4) * 1 + StartLocPoX), CInt((Hoogte / 5) * 3 + StartLocPoY))}
+        Dim Ster() As PointF = New PointF() {New Point(0, CInt(Hoogte / 3)), _
+                                           New Point(CInt(Breedte / 3), CInt(Hoogte / 3)), _
+                                           New Point(CInt(Breedte / 2), 0), _
+                                           New Point(CInt((Breedte / 3) * 2), CInt(Hoogte / 3)), _
+                                           New Point(Breedte, CInt(Hoogte / 3)), _
+                                           New Point(CInt((Breedte / 4) * 3), CInt((Hoogte / 5) * 3)), _
+                                           New Point(CInt((Breedte / 8) * 7), Hoogte), _
+                                           New Point(CInt(Breedte / 2), CInt((Hoogte / 4) * 3)), _
+                                           New Point(CInt((Breedte / 8) * 1), Hoogte), _
+                                           New Point(CInt((Breedte / 4) * 1), CInt((Hoogte / 5) * 3))}
         ' This must come before Fill and Draw to affect them, and it pivots on the top-left corner
         ' (0,0), not on the centre of the star.
         Graphic.RotateTransform(m_Rotate)
