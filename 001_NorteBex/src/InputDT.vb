@@ -35,27 +35,27 @@ Public Class InputDT
     Public Event TekstLostFocus()
     Public Event KeyEnter(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
-    Private m_def_TekstIngave As String = "A-"
-    Private m_def_TekstOverschrijven As Boolean = True
-    Private m_def_TekstEnabled As Boolean = True
+    Private m_TekstIngave As String = "A-"
+    Private m_TekstOverschrijven As Boolean = True
+    Private m_TekstEnabled As Boolean = True
     ''' <summary>
     ''' Chr(0) as PasswordChar means no masking.
     ''' </summary>
-    Private m_def_TekstPaswoord As Char = Nothing
-    Private m_def_TekstEditColor As Color = Color.Black
-    Private m_def_TekstForeColor As Color = Color.Black
-    Private m_def_TekstTestIngave As Boolean = True
-    Private m_def_KeyEnterRaise As Boolean = True
-    Private m_def_AutoReSize As Boolean = True
-    Private m_def_TekstBorderStyle As dtBorderConstant = dtBorderConstant.FixedSingle
+    Private m_TekstPaswoord As Char = Nothing
+    Private m_TekstEditColor As Color = Color.Black
+    Private m_TekstForeColor As Color = Color.Black
+    Private m_TekstTestIngave As Boolean = True
+    Private m_KeyEnterRaise As Boolean = True
+    Private m_AutoReSize As Boolean = True
+    Private m_TekstBorderStyle As dtBorderConstant = dtBorderConstant.FixedSingle
 
 
     Public Property AutoReSize() As Boolean
         Get
-            Return m_def_AutoReSize
+            Return m_AutoReSize
         End Get
         Set(ByVal value As Boolean)
-            m_def_AutoReSize = value
+            m_AutoReSize = value
             RaiseEvent AutoReSizeEvent()
             InputDT_Resize(Me, New System.EventArgs)
         End Set
@@ -63,10 +63,10 @@ Public Class InputDT
 
     Public Property KeyEnterRaise() As Boolean
         Get
-            Return m_def_KeyEnterRaise
+            Return m_KeyEnterRaise
         End Get
         Set(ByVal value As Boolean)
-            m_def_KeyEnterRaise = value
+            m_KeyEnterRaise = value
             RaiseEvent KeyEnterRaiseEvent()
         End Set
     End Property
@@ -81,53 +81,53 @@ Public Class InputDT
             txt.Enabled = Value
             RaiseEvent EnabledChange()
             ' Reassigning the same value only re-raises TekstOverschrijvenChange.
-            TekstOverschrijven = m_def_TekstOverschrijven
+            TekstOverschrijven = m_TekstOverschrijven
         End Set
     End Property
     Public Property TekstOverschrijven() As Boolean
         Get
-            Return m_def_TekstOverschrijven
+            Return m_TekstOverschrijven
         End Get
         Set(ByVal Value As Boolean)
-            m_def_TekstOverschrijven = Value
+            m_TekstOverschrijven = Value
             RaiseEvent TekstOverschrijvenChange()
         End Set
     End Property
     Public Property TekstEnabled() As Boolean
         Get
             ' Reading also pushes the stored value back into the text box.
-            Dim waarde As Boolean = m_def_TekstEnabled
+            Dim waarde As Boolean = m_TekstEnabled
             txt.Enabled = waarde
             Return waarde
         End Get
         Set(ByVal Value As Boolean)
-            m_def_TekstEnabled = Value
+            m_TekstEnabled = Value
             txt.Enabled = Value
         End Set
     End Property
     Public Property TekstPaswoord() As Char
         Get
-            Dim teken As Char = m_def_TekstPaswoord
+            Dim teken As Char = m_TekstPaswoord
             txt.PasswordChar = teken
             Return teken
         End Get
         Set(ByVal Value As Char)
-            m_def_TekstPaswoord = Value
+            m_TekstPaswoord = Value
             txt.PasswordChar = Value
         End Set
     End Property
     Public Property TekstIngave() As String
         Get
-            TekstIngave = m_def_TekstIngave
+            TekstIngave = m_TekstIngave
         End Get
         Set(ByVal Value As String)
-            m_def_TekstIngave = Value
+            m_TekstIngave = Value
 
             ' D- and B- force a fixed length of 8 and 15. Other codes keep the current MaxLength.
-            If m_def_TekstIngave = "D-" Then
+            If m_TekstIngave = "D-" Then
                 txt.MaxLength = 8
             End If
-            If m_def_TekstIngave = "B-" Then
+            If m_TekstIngave = "B-" Then
                 txt.MaxLength = 15
             End If
             RaiseEvent TekstIngaveChange()
@@ -137,10 +137,10 @@ Public Class InputDT
 
     Public Property TekstTestIngave() As Boolean
         Get
-            TekstTestIngave = m_def_TekstTestIngave
+            TekstTestIngave = m_TekstTestIngave
         End Get
         Set(ByVal Value As Boolean)
-            m_def_TekstTestIngave = Value
+            m_TekstTestIngave = Value
             RaiseEvent TekstTestIngaveChange()
         End Set
     End Property
@@ -161,10 +161,10 @@ Public Class InputDT
         Set(ByVal Value As Short)
             txt.MaxLength = Value
             ' The input-type length wins over the requested value for D- and B-.
-            If m_def_TekstIngave = "D-" Then
+            If m_TekstIngave = "D-" Then
                 txt.MaxLength = 8
             End If
-            If m_def_TekstIngave = "B-" Then
+            If m_TekstIngave = "B-" Then
                 txt.MaxLength = 15
             End If
             RaiseEvent TekstLengteChange()
@@ -229,19 +229,19 @@ Public Class InputDT
     End Property
     Public Property TekstForeColor() As System.Drawing.Color
         Get
-            TekstForeColor = m_def_TekstForeColor
+            TekstForeColor = m_TekstForeColor
         End Get
         Set(ByVal Value As System.Drawing.Color)
-            m_def_TekstForeColor = Value
+            m_TekstForeColor = Value
             RaiseEvent TekstForeColorChange()
         End Set
     End Property
     Public Property TekstEditColor() As System.Drawing.Color
         Get
-            TekstEditColor = m_def_TekstEditColor
+            TekstEditColor = m_TekstEditColor
         End Get
         Set(ByVal Value As System.Drawing.Color)
-            m_def_TekstEditColor = Value
+            m_TekstEditColor = Value
             RaiseEvent TekstEditColorChange()
         End Set
     End Property
@@ -299,7 +299,7 @@ Public Class InputDT
         ' AutoReSize is off, the branch below replaces this width.
         txt.Width = (txt.MaxLength + 1) * (txt.Font.SizeInPoints - 1.75)
 
-        If m_def_AutoReSize Then
+        If m_AutoReSize Then
 
             If Label.Text = "" Then
                 txt.Left = 0
@@ -357,10 +357,10 @@ Public Class InputDT
         txt.SelectionLength = 0
         txt.SelectionStart = 0
 
-        If m_def_TekstTestIngave Then
+        If m_TekstTestIngave Then
             Dim tek As String = txt.Text
             ' A failed check cancels validation, so focus stays in the field.
-            If Not dt.WoordTest(tek, m_def_TekstIngave, txt.MaxLength) Then
+            If Not dt.WoordTest(tek, m_TekstIngave, txt.MaxLength) Then
                 eventArgs.Cancel = True
                 ' Under Mono the form is left holding the text box itself as its active control;
                 ' selecting it again makes the next Tab leave the field as it should.
@@ -375,15 +375,15 @@ Public Class InputDT
 
     Private Sub Txt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txt.KeyPress
         Dim KeyAscii As Short = CShort(Asc(eventArgs.KeyChar))
-        If m_def_TekstTestIngave Then
-            KeyAscii = dt.LetterTest(KeyAscii, m_def_TekstIngave)
+        If m_TekstTestIngave Then
+            KeyAscii = dt.LetterTest(KeyAscii, m_TekstIngave)
         Else
             ' With testing off, keys are still filtered as A-.
             KeyAscii = dt.LetterTest(KeyAscii, "A-")
         End If
         ' In overwrite mode, selecting the next character makes the typed printable character
         ' replace it. Control characters below 32 and an existing selection are left alone.
-        If m_def_TekstOverschrijven And KeyAscii >= 32 And txt.SelectionLength = 0 Then txt.SelectionLength = 1
+        If m_TekstOverschrijven And KeyAscii >= 32 And txt.SelectionLength = 0 Then txt.SelectionLength = 1
         eventArgs.KeyChar = Chr(KeyAscii)
         ' LetterTest returning 0 means the key is rejected, so the text box must not process it.
         If KeyAscii = 0 Then eventArgs.Handled = True
@@ -397,9 +397,9 @@ Public Class InputDT
         If KeyCode = System.Windows.Forms.Keys.Insert And Shift = 0 Then
             ' This writes the field directly, so TekstOverschrijvenChange is not raised by the
             ' Insert key.
-            m_def_TekstOverschrijven = Not m_def_TekstOverschrijven
+            m_TekstOverschrijven = Not m_TekstOverschrijven
         End If
-        If m_def_KeyEnterRaise Then
+        If m_KeyEnterRaise Then
             ' Enter and Down move to the next control, and Up and Escape to the previous one, by
             ' faking Tab and Shift+Tab.
             If KeyCode = System.Windows.Forms.Keys.Return Or KeyCode = System.Windows.Forms.Keys.Down Then SendKeys.Send("{tab}")
@@ -420,14 +420,14 @@ Public Class InputDT
 
     Private Sub Txt_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txt.Enter
 
-        If m_def_TekstTestIngave Then
-            txt.ForeColor = m_def_TekstEditColor
+        If m_TekstTestIngave Then
+            txt.ForeColor = m_TekstEditColor
         End If
 
         ' Focus from a mouse click keeps the caret where the user clicked. Focus from the keyboard
         ' puts it at the start in overwrite mode, or after the trimmed text otherwise.
         If FocusViaMuis = False Then
-            If m_def_TekstOverschrijven Then
+            If m_TekstOverschrijven Then
                 txt.SelectionStart = 0
             Else
                 txt.SelectionStart = Len(RTrim(txt.Text))
