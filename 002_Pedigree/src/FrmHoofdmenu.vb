@@ -1,467 +1,177 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Imports ADODB
+Imports System.Data.SqlClient
+Imports ceTe.DynamicPDF
+Imports ceTe.DynamicPDF.PageElements
+Imports ceTe.DynamicPDF.LayoutEngine
+
 Partial Public Class FrmHoofdmenu
-    Inherits System.Windows.Forms.Form
+	Inherits Form
 
-#Region " Windows Form Designer generated code "
+	Private Function MaakRingnummer(ByVal vRingnummer As String) As String
+		Dim ResultaatRingnummer As String = ""
+		' Character 3 is skipped, so "NL 1234567" gives "NL-1234567"; shorter input yields a
+		' shorter result.
+		ResultaatRingnummer = (Mid(vRingnummer, 1, 2) + "-" + Mid(vRingnummer, 4, 7)).Trim
+		Return ResultaatRingnummer
+	End Function
 
-    ''' <summary>
-    ''' Every control field below stays Nothing until InitializeComponent runs, so any setup that
-    ''' uses them must follow this call.
-    ''' </summary>
-    Public Sub New()
-        InitializeComponent()
-    End Sub
+	Private Sub FrmHoofdmenu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+		If Not System.IO.File.Exists(DataBestand) Then CreateBestand(DataBestand)
+		System.IO.Directory.CreateDirectory(PatFotos)
+		Init.Printer = New Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.Printer
+		ZetParameters()
+	End Sub
 
-    'Form overrides dispose to clean up the component list.
-    <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Finally runs the base Dispose even if disposing the components throws, so the form
-        ' itself is still disposed.
-        Try
-            ' When disposing is False the call comes from the finalizer, where other managed
-            ' objects may already be finalized and must not be touched.
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
-    End Sub
+	''' <summary>
+	''' Reads the parameters of DataBestand and sets the menu texts, the items the parameters allow,
+	''' the startup photo and the status bar from them.
+	''' </summary>
+	Private Sub ZetParameters()
+		FrmParamet.LeesParameters()
+		Taalzetter()
+		WijzigenDataFolderToolStripMenuItem4.Visible = ParaBool(14)
+		WijzigenDataFolderToolStripMenuItem4.Enabled = ParaBool(14)
+		ConversieBestandenVorigeVersieToolStripMenuItem.Visible = ParaBool(15)
+		ConversieBestandenVorigeVersieToolStripMenuItem.Enabled = ParaBool(15)
+		NazichtBestandToolStripMenuItem.Visible = ParaBool(16)
+		NazichtBestandToolStripMenuItem.Enabled = ParaBool(16)
+		Pic.Image = Nothing
+		' Image.FromFile, under PictureBox.Load, does not follow MONO_IOMAP: the separators are made the
+		' system's own.
+		If System.IO.File.Exists(FotoPedigree(1)) Then Pic.Load(FotoPedigree(1).Replace("\"c, System.IO.Path.DirectorySeparatorChar))
+		ToolStripStatusLabel1.Text = LicentieNaam & "   " & Versie
+	End Sub
 
-    'Required by the Windows Form Designer
-    Private components As System.ComponentModel.IContainer
+	Private Sub Taalzetter()
+		OpenenToolStripMenuItem.Text = trimTaal("Openen\Ouvrir", Taalcode)
+		PedigreeToolStripMenuItem.Text = trimTaal("Pedigree\Pedigree", Taalcode)
+		WedstrijdenToolStripMenuItem.Text = trimTaal("Wedstrijden\Concours", Taalcode)
+		RapportenWedstrijdenToolStripMenuItem.Text = trimTaal("Rapporten wedstrijden\Rapports concours", Taalcode)
+		AdressenToolStripMenuItem.Text = trimTaal("Adressen\Adresses", Taalcode)
+		LosplaatsenToolStripMenuItem.Text = trimTaal("Losplaatsen\Lieux de lâcher", Taalcode)
+		KweekToolStripMenuItem.Text = trimTaal("Kweek\Elevage", Taalcode)
+		KoppelDatumToolStripMeniItem.Text = trimTaal("Koppel datum\Date d'accouplement", Taalcode)
+		EindeToolStripMenuItem.Text = trimTaal("Einde\Fin", Taalcode)
+		LijstenToolStripMenuItem.Text = trimTaal("Lijsten\Listes", Taalcode)
+		DuivenToolStripMenuItem.Text = trimTaal("Duiven\Pigeons", Taalcode)
+		HoklijstToolStripMenuItem.Text = trimTaal("Hoklijst\Liste du colombier", Taalcode)
+		JongenUitToolStripMenuItem.Text = trimTaal("Jongen uit\Jeunes éclos", Taalcode)
+		DuivenPerJaartalToolStripMenuItem.Text = trimTaal("Duiven per jaartal\Pigeons par année", Taalcode)
+		WedstrijdenLijstToolStripMenuItem.Text = trimTaal("Wedstrijden\Concours", Taalcode)
+		BehaaldePrijzenToolStripMenuItem.Text = trimTaal("Behaalde prijzen\Prix obtenus", Taalcode)
+		BehaaldeGelprijzenToolStripMenuItem.Text = trimTaal("Behaalde geldprijzen\Prix en argent obtenus", Taalcode)
+		BesteDuivenToolStripMenuItem.Text = trimTaal("Beste duiven\Meilleurs pigeons", Taalcode)
+		VrijeLijstenToolStripMenuItem.Text = trimTaal("Vrije lijsten\Listes libres", Taalcode)
+		PrijzenNationaleWedstrijdenToolStripMenuItem.Text = trimTaal("Prijzen nationale wedstrijden\Prix concours nationaux", Taalcode)
+		PrijzenPerDuifToolStripMenuItem.Text = trimTaal("Prijzen per duif\Prix par pigeon", Taalcode)
+		NuttigeprogrammasToolStripMenuItem.Text = trimTaal("Nuttige programma's\Programmes utiles", Taalcode)
+		ParametersToolStripMenuItem.Text = trimTaal("Parameters\Paramètres", Taalcode)
+		BackupGegevensToolStripMenuItem.Text = trimTaal("Backup gegevens\Sauvegarde des données", Taalcode)
+		RestoreGegevensToolStripMenuItem.Text = trimTaal("Restore gegevens\Restauration des données", Taalcode)
+		ConversieBestandenVorigeVersieToolStripMenuItem.Text = trimTaal("Conversie bestanden vorige versie\Conversion fiches version précédente", Taalcode)
+		NazichtBestandToolStripMenuItem.Text = trimTaal("Nazicht bestand\Vérification fichier", Taalcode)
+		WijzigenDataFolderToolStripMenuItem4.Text = trimTaal("Wijzigen data folder\Modification de répertoire", Taalcode)
+		RecuperatieBestandenToolStripMenuItem.Text = trimTaal("Recuperatie bestanden\Récupération fichiers", Taalcode)
+		ToolStripMenuItemExportDuiven.Text = trimTaal("Export duiven\Exporter des pigeons", Taalcode)
+		ToolStripMenuItemImportDuiven.Text = trimTaal("Import duiven\Importer des pigeons", Taalcode)
+		HelpToolStripMenuItem.Text = trimTaal("Help\Aide", Taalcode)
+		HelpToolStripMenuItem1.Text = trimTaal("Help\Aide", Taalcode)
+		InfoToolStripMenuItem.Text = trimTaal("Info\Info", Taalcode)
+		ToolStripMenuUpdate.Text = trimTaal("Update\Mise à jour", Taalcode)
+	End Sub
 
-    'NOTE: The following procedure is required by the Windows Form Designer
-    'It can be modified using the Windows Form Designer.  
-    'Do not modify it using the code editor.
-    <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponent()
-        Me.components = New System.ComponentModel.Container()
-        Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.OpenenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PedigreeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.WedstrijdenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.RapportenWedstrijdenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AdressenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.LosplaatsenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.KweekToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.KoppelDatumToolStripMeniItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.EindeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.LijstenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DuivenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.HoklijstToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.JongenUitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DuivenPerJaartalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.WedstrijdenLijstToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.BehaaldePrijzenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.BehaaldeGelprijzenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.BesteDuivenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.VrijeLijstenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrijzenNationaleWedstrijdenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrijzenPerDuifToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.NuttigeprogrammasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ParametersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.BackupGegevensToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.RestoreGegevensToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ConversieBestandenVorigeVersieToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripSeparator()
-        Me.NazichtBestandToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.WijzigenDataFolderToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.RecuperatieBestandenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ToolStripMenuItemExportDuiven = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItemImportDuiven = New System.Windows.Forms.ToolStripMenuItem()
-        Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.HelpToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.InfoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuUpdate = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Pic = New System.Windows.Forms.PictureBox()
-        Me.StatusStrip = New System.Windows.Forms.StatusStrip()
-        Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
-        Me.FolderZoeker = New System.Windows.Forms.FolderBrowserDialog()
-        Me.HelpProvider1 = New System.Windows.Forms.HelpProvider()
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.dg = New System.Windows.Forms.DataGridView()
-        Me.lblUpdate = New System.Windows.Forms.Label()
-        Me.MenuStrip1.SuspendLayout()
-        Me.StatusStrip.SuspendLayout()
-        CType(Me.Pic, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.dg, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.SuspendLayout()
-        '
-        'MenuStrip1
-        '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenenToolStripMenuItem, Me.LijstenToolStripMenuItem, Me.NuttigeprogrammasToolStripMenuItem, Me.HelpToolStripMenuItem})
-        Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
-        Me.MenuStrip1.Name = "MenuStrip1"
-        Me.MenuStrip1.Size = New System.Drawing.Size(800, 24)
-        Me.MenuStrip1.TabIndex = 0
-        '
-        'OpenenToolStripMenuItem
-        '
-        Me.OpenenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PedigreeToolStripMenuItem, Me.WedstrijdenToolStripMenuItem, Me.RapportenWedstrijdenToolStripMenuItem, Me.AdressenToolStripMenuItem, Me.LosplaatsenToolStripMenuItem, Me.KweekToolStripMenuItem, Me.KoppelDatumToolStripMeniItem, Me.ToolStripMenuItem1, Me.EindeToolStripMenuItem})
-        Me.OpenenToolStripMenuItem.Name = "OpenenToolStripMenuItem"
-        Me.OpenenToolStripMenuItem.Text = "Openen"
-        '
-        'PedigreeToolStripMenuItem
-        '
-        Me.PedigreeToolStripMenuItem.Name = "PedigreeToolStripMenuItem"
-        Me.PedigreeToolStripMenuItem.Text = "Pedigree"
-        '
-        'WedstrijdenToolStripMenuItem
-        '
-        Me.WedstrijdenToolStripMenuItem.Enabled = False
-        Me.WedstrijdenToolStripMenuItem.Name = "WedstrijdenToolStripMenuItem"
-        Me.WedstrijdenToolStripMenuItem.Text = "Wedstrijden"
-        '
-        'RapportenWedstrijdenToolStripMenuItem
-        '
-        Me.RapportenWedstrijdenToolStripMenuItem.Enabled = False
-        Me.RapportenWedstrijdenToolStripMenuItem.Name = "RapportenWedstrijdenToolStripMenuItem"
-        Me.RapportenWedstrijdenToolStripMenuItem.Text = "Rapporten wedstrijden"
-        '
-        'AdressenToolStripMenuItem
-        '
-        Me.AdressenToolStripMenuItem.Name = "AdressenToolStripMenuItem"
-        Me.AdressenToolStripMenuItem.Text = "Adressen"
-        '
-        'LosplaatsenToolStripMenuItem
-        '
-        Me.LosplaatsenToolStripMenuItem.Name = "LosplaatsenToolStripMenuItem"
-        Me.LosplaatsenToolStripMenuItem.Text = "Losplaatsen"
-        '
-        'KweekToolStripMenuItem
-        '
-        Me.KweekToolStripMenuItem.Name = "KweekToolStripMenuItem"
-        Me.KweekToolStripMenuItem.Text = "Kweek"
-        '
-        'KoppelDatumToolStripMeniItem
-        '
-        Me.KoppelDatumToolStripMeniItem.Enabled = False
-        Me.KoppelDatumToolStripMeniItem.Name = "KoppelDatumToolStripMeniItem"
-        Me.KoppelDatumToolStripMeniItem.Text = "Koppel datum"
-        '
-        'ToolStripMenuItem1
-        '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        '
-        'EindeToolStripMenuItem
-        '
-        Me.EindeToolStripMenuItem.Name = "EindeToolStripMenuItem"
-        Me.EindeToolStripMenuItem.Text = "Einde"
-        '
-        'LijstenToolStripMenuItem
-        '
-        Me.LijstenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DuivenToolStripMenuItem, Me.HoklijstToolStripMenuItem, Me.JongenUitToolStripMenuItem, Me.DuivenPerJaartalToolStripMenuItem, Me.WedstrijdenLijstToolStripMenuItem, Me.BehaaldePrijzenToolStripMenuItem, Me.BehaaldeGelprijzenToolStripMenuItem, Me.BesteDuivenToolStripMenuItem, Me.VrijeLijstenToolStripMenuItem, Me.PrijzenNationaleWedstrijdenToolStripMenuItem, Me.PrijzenPerDuifToolStripMenuItem})
-        Me.LijstenToolStripMenuItem.Name = "LijstenToolStripMenuItem"
-        Me.LijstenToolStripMenuItem.Text = "Lijsten"
-        '
-        'DuivenToolStripMenuItem
-        '
-        Me.DuivenToolStripMenuItem.Name = "DuivenToolStripMenuItem"
-        Me.DuivenToolStripMenuItem.Text = "Duiven"
-        '
-        'HoklijstToolStripMenuItem
-        '
-        Me.HoklijstToolStripMenuItem.Enabled = False
-        Me.HoklijstToolStripMenuItem.Name = "HoklijstToolStripMenuItem"
-        Me.HoklijstToolStripMenuItem.Text = "Hoklijst"
-        '
-        'JongenUitToolStripMenuItem
-        '
-        Me.JongenUitToolStripMenuItem.Enabled = False
-        Me.JongenUitToolStripMenuItem.Name = "JongenUitToolStripMenuItem"
-        Me.JongenUitToolStripMenuItem.Text = "Jongen uit"
-        '
-        'DuivenPerJaartalToolStripMenuItem
-        '
-        Me.DuivenPerJaartalToolStripMenuItem.Enabled = False
-        Me.DuivenPerJaartalToolStripMenuItem.Name = "DuivenPerJaartalToolStripMenuItem"
-        Me.DuivenPerJaartalToolStripMenuItem.Text = "Duiven per jaartal"
-        '
-        'WedstrijdenLijstToolStripMenuItem
-        '
-        Me.WedstrijdenLijstToolStripMenuItem.Name = "WedstrijdenLijstToolStripMenuItem"
-        Me.WedstrijdenLijstToolStripMenuItem.Text = "Wedstrijden"
-        '
-        'BehaaldePrijzenToolStripMenuItem
-        '
-        Me.BehaaldePrijzenToolStripMenuItem.Enabled = False
-        Me.BehaaldePrijzenToolStripMenuItem.Name = "BehaaldePrijzenToolStripMenuItem"
-        Me.BehaaldePrijzenToolStripMenuItem.Text = "Behaalde prijzen"
-        '
-        'BehaaldeGelprijzenToolStripMenuItem
-        '
-        Me.BehaaldeGelprijzenToolStripMenuItem.Enabled = False
-        Me.BehaaldeGelprijzenToolStripMenuItem.Name = "BehaaldeGelprijzenToolStripMenuItem"
-        Me.BehaaldeGelprijzenToolStripMenuItem.Text = "Behaalde geldprijzen"
-        '
-        'BesteDuivenToolStripMenuItem
-        '
-        Me.BesteDuivenToolStripMenuItem.Enabled = False
-        Me.BesteDuivenToolStripMenuItem.Name = "BesteDuivenToolStripMenuItem"
-        Me.BesteDuivenToolStripMenuItem.Text = "Beste duiven"
-        '
-        'VrijeLijstenToolStripMenuItem
-        '
-        Me.VrijeLijstenToolStripMenuItem.Enabled = False
-        Me.VrijeLijstenToolStripMenuItem.Name = "VrijeLijstenToolStripMenuItem"
-        Me.VrijeLijstenToolStripMenuItem.Text = "Vrije lijsten"
-        '
-        'PrijzenNationaleWedstrijdenToolStripMenuItem
-        '
-        Me.PrijzenNationaleWedstrijdenToolStripMenuItem.Enabled = False
-        Me.PrijzenNationaleWedstrijdenToolStripMenuItem.Name = "PrijzenNationaleWedstrijdenToolStripMenuItem"
-        Me.PrijzenNationaleWedstrijdenToolStripMenuItem.Text = "Prijzen nationale wedstrijden"
-        '
-        'PrijzenPerDuifToolStripMenuItem
-        '
-        Me.PrijzenPerDuifToolStripMenuItem.Name = "PrijzenPerDuifToolStripMenuItem"
-        Me.PrijzenPerDuifToolStripMenuItem.Text = "Prijzen per duif"
-        '
-        'NuttigeprogrammasToolStripMenuItem
-        '
-        Me.NuttigeprogrammasToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ParametersToolStripMenuItem, Me.ToolStripMenuItem2, Me.BackupGegevensToolStripMenuItem, Me.RestoreGegevensToolStripMenuItem, Me.ToolStripMenuItem3, Me.ConversieBestandenVorigeVersieToolStripMenuItem, Me.ToolStripMenuItem5, Me.NazichtBestandToolStripMenuItem, Me.ToolStripSeparator1, Me.WijzigenDataFolderToolStripMenuItem4, Me.RecuperatieBestandenToolStripMenuItem, Me.ToolStripSeparator2, Me.ToolStripMenuItemExportDuiven, Me.ToolStripMenuItemImportDuiven})
-        Me.NuttigeprogrammasToolStripMenuItem.Name = "NuttigeprogrammasToolStripMenuItem"
-        Me.NuttigeprogrammasToolStripMenuItem.Text = "Nuttige programma's"
-        '
-        'ParametersToolStripMenuItem
-        '
-        Me.ParametersToolStripMenuItem.Name = "ParametersToolStripMenuItem"
-        Me.ParametersToolStripMenuItem.Text = "Parameters"
-        '
-        'ToolStripMenuItem2
-        '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        '
-        'BackupGegevensToolStripMenuItem
-        '
-        Me.BackupGegevensToolStripMenuItem.Name = "BackupGegevensToolStripMenuItem"
-        Me.BackupGegevensToolStripMenuItem.Text = "Backup gegevens"
-        '
-        'RestoreGegevensToolStripMenuItem
-        '
-        Me.RestoreGegevensToolStripMenuItem.Name = "RestoreGegevensToolStripMenuItem"
-        Me.RestoreGegevensToolStripMenuItem.Text = "Restore gegevens"
-        '
-        'ToolStripMenuItem3
-        '
-        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-        '
-        'ConversieBestandenVorigeVersieToolStripMenuItem
-        '
-        Me.ConversieBestandenVorigeVersieToolStripMenuItem.Name = "ConversieBestandenVorigeVersieToolStripMenuItem"
-        Me.ConversieBestandenVorigeVersieToolStripMenuItem.Text = "Conversie bestanden vorige versie"
-        '
-        'ToolStripMenuItem5
-        '
-        Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
-        '
-        'NazichtBestandToolStripMenuItem
-        '
-        Me.NazichtBestandToolStripMenuItem.Name = "NazichtBestandToolStripMenuItem"
-        Me.NazichtBestandToolStripMenuItem.Text = "Nazicht bestand"
-        '
-        'ToolStripSeparator1
-        '
-        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        '
-        'WijzigenDataFolderToolStripMenuItem4
-        '
-        Me.WijzigenDataFolderToolStripMenuItem4.Name = "WijzigenDataFolderToolStripMenuItem4"
-        Me.WijzigenDataFolderToolStripMenuItem4.Text = "Wijzigen data folder"
-        '
-        'RecuperatieBestandenToolStripMenuItem
-        '
-        Me.RecuperatieBestandenToolStripMenuItem.Enabled = False
-        Me.RecuperatieBestandenToolStripMenuItem.Name = "RecuperatieBestandenToolStripMenuItem"
-        Me.RecuperatieBestandenToolStripMenuItem.Text = "Recuperatie bestanden"
-        '
-        'ToolStripSeparator2
-        '
-        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
-        '
-        'ToolStripMenuItemExportDuiven
-        '
-        Me.ToolStripMenuItemExportDuiven.Name = "ToolStripMenuItemExportDuiven"
-        Me.ToolStripMenuItemExportDuiven.Text = "Export duiven"
-        '
-        'ToolStripMenuItemImportDuiven
-        '
-        Me.ToolStripMenuItemImportDuiven.Name = "ToolStripMenuItemImportDuiven"
-        Me.ToolStripMenuItemImportDuiven.Text = "Import duiven"
-        '
-        'HelpToolStripMenuItem
-        '
-        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpToolStripMenuItem1, Me.InfoToolStripMenuItem, Me.ToolStripMenuUpdate})
-        Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
-        Me.HelpToolStripMenuItem.Text = "Help"
-        '
-        'HelpToolStripMenuItem1
-        '
-        Me.HelpToolStripMenuItem1.Enabled = False
-        Me.HelpToolStripMenuItem1.Name = "HelpToolStripMenuItem1"
-        Me.HelpToolStripMenuItem1.Text = "Help"
-        '
-        'InfoToolStripMenuItem
-        '
-        Me.InfoToolStripMenuItem.Name = "InfoToolStripMenuItem"
-        Me.InfoToolStripMenuItem.Text = "Info"
-        '
-        'ToolStripMenuUpdate
-        '
-        Me.ToolStripMenuUpdate.Enabled = False
-        Me.ToolStripMenuUpdate.Name = "ToolStripMenuUpdate"
-        Me.ToolStripMenuUpdate.Text = "Update"
-        '
-        'Pic
-        '
-        Me.Pic.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Pic.Location = New System.Drawing.Point(0, 24)
-        Me.Pic.Name = "Pic"
-        Me.Pic.Size = New System.Drawing.Size(800, 504)
-        Me.Pic.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
-        Me.Pic.TabIndex = 1
-        Me.Pic.TabStop = False
-        '
-        'StatusStrip
-        '
-        Me.StatusStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1})
-        Me.StatusStrip.Location = New System.Drawing.Point(0, 528)
-        Me.StatusStrip.Name = "StatusStrip"
-        Me.StatusStrip.Size = New System.Drawing.Size(800, 22)
-        Me.StatusStrip.TabIndex = 2
-        '
-        'ToolStripStatusLabel1
-        '
-        Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
-        Me.ToolStripStatusLabel1.Size = New System.Drawing.Size(0, 17)
-        '
-        'Button1
-        '
-        Me.Button1.Location = New System.Drawing.Point(12, 40)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 3
-        Me.Button1.Text = "Button1"
-        Me.Button1.UseVisualStyleBackColor = True
-        Me.Button1.Visible = False
-        '
-        'dg
-        '
-        Me.dg.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg.Location = New System.Drawing.Point(12, 70)
-        Me.dg.Name = "dg"
-        Me.dg.Size = New System.Drawing.Size(240, 150)
-        Me.dg.TabIndex = 4
-        Me.dg.Visible = False
-        '
-        'lblUpdate
-        '
-        Me.lblUpdate.AutoSize = True
-        Me.lblUpdate.Location = New System.Drawing.Point(12, 230)
-        Me.lblUpdate.Name = "lblUpdate"
-        Me.lblUpdate.Size = New System.Drawing.Size(0, 13)
-        Me.lblUpdate.TabIndex = 5
-        Me.lblUpdate.Visible = False
-        '
-        'FrmHoofdmenu
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 550)
-        Me.Controls.Add(Me.lblUpdate)
-        Me.Controls.Add(Me.dg)
-        Me.Controls.Add(Me.Button1)
-        Me.Controls.Add(Me.Pic)
-        Me.Controls.Add(Me.StatusStrip)
-        Me.Controls.Add(Me.MenuStrip1)
-        Me.MainMenuStrip = Me.MenuStrip1
-        Me.Name = "FrmHoofdmenu"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Pedigree"
-        Me.MenuStrip1.ResumeLayout(False)
-        Me.MenuStrip1.PerformLayout()
-        Me.StatusStrip.ResumeLayout(False)
-        Me.StatusStrip.PerformLayout()
-        CType(Me.Pic, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.dg, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.ResumeLayout(False)
-        Me.PerformLayout()
+	Private Sub AdressenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdressenToolStripMenuItem.Click
+		FrmAdressen.Start()
+	End Sub
 
-    End Sub
+	Private Sub LosplaatsenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LosplaatsenToolStripMenuItem.Click
+		FrmLosplaatsen.Start()
+	End Sub
 
-    ''' <summary>
-    ''' WithEvents lets Handles clauses bind to these fields by name; assigning a new object to a
-    ''' field moves those handlers to the new object.
-    ''' </summary>
-    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents OpenenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PedigreeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents WedstrijdenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents RapportenWedstrijdenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AdressenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LosplaatsenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents KweekToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents EindeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LijstenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DuivenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents HoklijstToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents JongenUitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DuivenPerJaartalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents WedstrijdenLijstToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BehaaldePrijzenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BehaaldeGelprijzenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BesteDuivenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents NuttigeprogrammasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ParametersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents HelpToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents InfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents BackupGegevensToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents RestoreGegevensToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ConversieBestandenVorigeVersieToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents NazichtBestandToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Pic As System.Windows.Forms.PictureBox
-    Friend WithEvents StatusStrip As System.Windows.Forms.StatusStrip
-    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents dg As System.Windows.Forms.DataGridView
-    Friend WithEvents KoppelDatumToolStripMeniItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents WijzigenDataFolderToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents FolderZoeker As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents VrijeLijstenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents lblUpdate As System.Windows.Forms.Label
-    Friend WithEvents PrijzenNationaleWedstrijdenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuUpdate As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents RecuperatieBestandenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripMenuItemExportDuiven As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItemImportDuiven As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PrijzenPerDuifToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Private Sub KweekToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KweekToolStripMenuItem.Click
+		FrmKweek.Start()
+	End Sub
 
+	Private Sub EindeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EindeToolStripMenuItem.Click
+		Me.Close()
+	End Sub
 
-#End Region
-    ''' <summary>
-    ''' This provider is separate from HelpProvider1 and is not added to components, so the Dispose
-    ''' override never releases it.
-    ''' </summary>
-    Dim help As HelpProvider = New HelpProvider
-    ''' <summary>
-    ''' VB gives the upper bound, not the length, so this holds 101 strings, indexes 0 to 100; Dim
-    ''' at class level makes it Private.
-    ''' </summary>
-    Dim Taal(100) As String
+	''' <summary>
+	''' The choices are FrmAfdrukPediPal's modes 1 to 5 in their order.
+	''' </summary>
+	Private Sub PedigreeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PedigreeToolStripMenuItem.Click
+		Dim Ring As String = New NorteBex.frmInputDTBox().Antwoord("Pedigree", trimTaal("Ringnummer van de duif\Bague du pigeon", Taalcode), trimTaal("Ringnummer :\Bague :", Taalcode), "A-", 12, "", False)
+		If Trim(Ring) = "" Then Exit Sub
+		Dim Keuze As Short = ZetKeuzeMenu(Me, trimTaal("Pedigree,Palmares,Pedigree en palmares,Fiche,XML\Pedigree,Palmarès,Pedigree et palmarès,Fiche,XML", Taalcode), 0, 0, System.Drawing.Color.Beige, "Pedigree")
+		If Keuze > 0 Then FrmAfdrukPediPal.Start(Trim(MaakRing(Ring)), Keuze)
+	End Sub
+
+	Private Sub DuivenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DuivenToolStripMenuItem.Click
+		FrmLijsten.Start(DataBestand, "duiven", "")
+	End Sub
+
+	Private Sub WedstrijdenLijstToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WedstrijdenLijstToolStripMenuItem.Click
+		FrmLijsten.Start(DataBestand, "vluchten", "")
+	End Sub
+
+	Private Sub PrijzenPerDuifToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrijzenPerDuifToolStripMenuItem.Click
+		FrmLijstPrijzenPerDuif.ShowDialog()
+	End Sub
+
+	Private Sub ParametersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParametersToolStripMenuItem.Click
+		FrmParamet.ShowDialog()
+		ZetParameters()
+	End Sub
+
+	Private Sub ToolStripMenuItemExportDuiven_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemExportDuiven.Click
+		FrmExportImportDuiven.Start(1)
+	End Sub
+
+	Private Sub ToolStripMenuItemImportDuiven_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemImportDuiven.Click
+		FrmExportImportDuiven.Start(2)
+	End Sub
+
+	Private Sub ConversieBestandenVorigeVersieToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConversieBestandenVorigeVersieToolStripMenuItem.Click
+		Conduiven2()
+	End Sub
+
+	Private Sub NazichtBestandToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NazichtBestandToolStripMenuItem.Click
+		CompactMDB(DataBestand)
+	End Sub
+
+	Private Sub BackupGegevensToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackupGegevensToolStripMenuItem.Click
+		If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+		System.IO.File.Copy(DataBestand, System.IO.Path.Combine(FolderBrowserDialog1.SelectedPath, "pedigree.mdb"), True)
+	End Sub
+
+	Private Sub RestoreGegevensToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreGegevensToolStripMenuItem.Click
+		If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+		Dim Bron As String = System.IO.Path.Combine(FolderBrowserDialog1.SelectedPath, "pedigree.mdb")
+		If Not System.IO.File.Exists(Bron) Then
+			MsgBox(Bron & trimTaal(" niet gevonden\ introuvable", Taalcode), MsgBoxStyle.Critical)
+			Exit Sub
+		End If
+		System.IO.File.Copy(Bron, DataBestand, True)
+		ZetParameters()
+	End Sub
+
+	Private Sub WijzigenDataFolderToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WijzigenDataFolderToolStripMenuItem4.Click
+		If FolderZoeker.ShowDialog() <> DialogResult.OK Then Exit Sub
+		DataBestand = System.IO.Path.Combine(FolderZoeker.SelectedPath, "pedigree.mdb")
+		If Not System.IO.File.Exists(DataBestand) Then CreateBestand(DataBestand)
+		ZetParameters()
+	End Sub
+
+	Private Sub InfoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoToolStripMenuItem.Click
+		MsgBox(Logo & vbCrLf & Versie, MsgBoxStyle.Information, "Info")
+	End Sub
+
+	''' <summary>
+	''' True when the ring is already in duiven of DataBestand. Each call reads the file again, so
+	''' rows that Conduiven2 added before are seen.
+	''' </summary>
+	Private Function isDuifAanwezig(ByVal vRingnummer As String) As Boolean
+		Dim Tafel As DataTable = RunQuery(DataBestand, "select ringnummer from duiven where ringnummer='" & vRingnummer.Replace("'", "''") & "'", False, Nothing)
+		Return Tafel IsNot Nothing AndAlso Tafel.Rows.Count > 0
+	End Function
 End Class
