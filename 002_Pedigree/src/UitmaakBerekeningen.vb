@@ -48,16 +48,16 @@ Module UitmaakBerekeningen
         '+13.24,0     'uitvoer string
         BerekenTijdKlokVerschil = ""
 
-        Dim VerschilSecOefen, VerschilSecVerkoop As Double
+        Dim MoederklokSec, SpelersklokSec As Double
         Dim VerschilSecHulp, SecS, SecM, SecU As Double
         Dim Teken As String
 
 
-        VerschilSecOefen = TijdNaarSeconden(vMoederklok)
-        VerschilSecVerkoop = TijdNaarSeconden(vSpelersklok)
-        VerschilSecHulp = VerschilSecVerkoop - VerschilSecOefen
+        MoederklokSec = TijdNaarSeconden(vMoederklok)
+        SpelersklokSec = TijdNaarSeconden(vSpelersklok)
+        VerschilSecHulp = SpelersklokSec - MoederklokSec
         ' If either clock reads zero, the result is an empty string.
-        If VerschilSecVerkoop = 0 Or VerschilSecOefen = 0 Then Exit Function
+        If SpelersklokSec = 0 Or MoederklokSec = 0 Then Exit Function
         Teken = "+"
         If VerschilSecHulp < 0 Then Teken = "-"
         VerschilSecHulp = Math.Abs(VerschilSecHulp)
@@ -82,7 +82,7 @@ Module UitmaakBerekeningen
         Dim AantalnachtenSec, VerschilSec As Double 'aantal nachten Sec,verschil moeder-en spelersklok sec
         Dim MoederklokSec, SpelersklokSec, Bestatigingsec As Double 'moederklok sec, spelersklok sec, bestatiging sec
         Dim Klassementsec, Juistuursec As Double 'klassement sec, juistuur sec
-        Dim AantalnachtenSecDH, Klassenachtsec, ToegekendeSec As Double 'aantalnachten min duurneutralenacht sec
+        Dim AantalnachtenSecDH, Klassenachtsec As Double 'aantalnachten min duurneutralenacht sec
         Dim DagDummy As Double
 
         'invoer van string naar getal
@@ -93,9 +93,8 @@ Module UitmaakBerekeningen
         VerschilSec = SpelersklokSec - MoederklokSec
         ' Equal clocks mean no drift, so the constatation time is returned unchanged.
         If VerschilSec = 0 Then
-            ToegekendeSec = Bestatigingsec
             DagDummy = 0
-            Return SecondenNaarTijd(ToegekendeSec, DagDummy)
+            Return SecondenNaarTijd(Bestatigingsec, DagDummy)
         End If
         'invoer t.o.v. relatieve klok
         'verschilklok berekenen
@@ -108,9 +107,8 @@ Module UitmaakBerekeningen
         ' 06.00000, one night, drift 10 s, constatation 14.00000: 10 * 115200 / 93610 = 12.3 s,
         ' giving 13.59477.
         Juistuursec = Bestatigingsec - Int((VerschilSec * AantalnachtenSecDH / Klassementsec * 10) + 0.5) / 10
-        ToegekendeSec = Juistuursec
         DagDummy = 0
-        Return SecondenNaarTijd(ToegekendeSec, DagDummy)
+        Return SecondenNaarTijd(Juistuursec, DagDummy)
     End Function
     'snelheid
     Public Function BerekenSnelheid(ByVal Lostijd As String, ByVal Afstand As Double, ByVal Basis As Double, ByVal Bestat As String, ByVal Vluchtdag As Double, ByVal SLPSEC() As Double, ByVal OpsSec() As Double, ByVal TusSec() As Double, ByRef Dag As Double, ByRef Snel As Double) As String
@@ -372,10 +370,9 @@ Module UitmaakBerekeningen
     End Function
     Public Function ConValSnelheidStr(ByVal vGetal As Single) As String
 
-        Dim lSingle As Double = vGetal
         Dim lConverted As String
         Dim lSnelheid As Single
-        Dim lSekonden As Short
+        Dim lDagen As Short
 
 
         'delen in seconden bv 242.7 secs
@@ -387,16 +384,16 @@ Module UitmaakBerekeningen
         ' Negative input is a time from BerekenSnelheid: whole multiples of 240000 are days, the
         ' rest is HHMMSS.T. Example: -375947.7 gives 2-13.5947,7, with days shown 1-based.
         vGetal = Math.Abs(vGetal)
-        lSekonden = Int(vGetal / 240000.0)
+        lDagen = Int(vGetal / 240000.0)
 
         'snelheid berekenen
-        lSnelheid = vGetal - lSekonden * 240000.0
+        lSnelheid = vGetal - lDagen * 240000.0
 
         'geheel getal omzetten (punt tot komma)
         lConverted = Mid(Str(lSnelheid + 1000000.01), 3, 8)
-        lConverted = Trim(Str(lSekonden + 1)) + "-" + lConverted
+        lConverted = Trim(Str(lDagen + 1)) + "-" + lConverted
 
-        If lSekonden < 10 Then
+        If lDagen < 10 Then
             lConverted = Left(lConverted, 4) + "." + Mid(lConverted, 5, 4) + "," + Right(lConverted, 1)
 
         Else
@@ -411,7 +408,6 @@ Module UitmaakBerekeningen
         Juistdag = ""
         ' Any ] is removed so the category cannot close the bracketed column name.
         teb = "[Afgegeven" + Replace(Trim(vCat), "]", "") + "]"
-        Opdracht = ""
         Opdracht = "SELECT nrrecord,nrliefhebber,afstand,sorteren,naamlff,vluchtdag,juistuur FROM bestatigingen "
         Opdracht = Opdracht + "where " + Trim(teb) + "<>'' "
         Opdracht = Opdracht + "order by val(sorteren) DESC,afstand desc," + teb
@@ -474,13 +470,13 @@ Module UitmaakBerekeningen
                 Next
                 'verschil neutr. in sec.
                 For RijVr = 1 To 11
-                    Dim NeutOp As Double = TijdNaarSeconden(DatNeutrVan(RijVr))
-                    Dim NeutOnder As Double = TijdNaarSeconden(DatNeutrTot(RijVr))
+                    Dim NeutVanSec As Double = TijdNaarSeconden(DatNeutrVan(RijVr))
+                    Dim NeutTotSec As Double = TijdNaarSeconden(DatNeutrTot(RijVr))
                     ' The NeutOnder value is the start on day n and the NeutOp value is the end on
                     ' day n + 1. Example: 22.00 to 05.00 gives 86400 - 79200 + 18000 = 25200.
-                    Verschil = (86400 - NeutOp + NeutOnder)
-                    Ophaaltotsec(RijVr) = NeutOp + ((RijVr - 1) * 86400)
-                    Ophaalvanafsec(RijVr) = NeutOnder + (RijVr * 86400)
+                    Verschil = (86400 - NeutVanSec + NeutTotSec)
+                    Ophaaltotsec(RijVr) = NeutVanSec + ((RijVr - 1) * 86400)
+                    Ophaalvanafsec(RijVr) = NeutTotSec + (RijVr * 86400)
                     VerschilNeutralen(RijVr) = Verschil
                 Next
                 t = Nothing
