@@ -38,8 +38,8 @@ Public Class FrmSnelheid
         Dim dSlp As Double
         Dim dOps As Double
         Dim dTus As Double
-        ' Index 0 is never filled. Slot i runs from 22.00 on day i-1 to 05.00 on day i. If the
-        ' helper returns seconds since midnight, slot 1 is 79200 to 104400 and each gap is 86400 -
+        ' Index 0 is never filled. Slot i runs from 22.00 on day i-1 to 05.00 on day i. In seconds
+        ' since midnight, slot 1 is 79200 to 104400 and each gap is 86400 -
         ' 79200 + 18000 = 25200.
         For i = 1 To 11
             dSlp = UitmaakBerekeningen.TijdNaarSeconden("22.00")
@@ -73,7 +73,7 @@ Public Class FrmSnelheid
         Me.ShowDialog()
     End Sub
 
-    Private Sub FrmSnelheidTabel_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmSnelheid_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Me.Dispose()
     End Sub
 
@@ -202,9 +202,9 @@ Public Class FrmSnelheid
                 ' overrides the computed one.
                 Afstand = Val(inpAfstand.Tekst)
 
-                Dim gem As Double = 1
-                Dim Verschil As Double = 0
-                Dim snelheid As String = UitmaakBerekeningen.BerekenSnelheid(inpLostijd.Tekst, Afstand, BasisAfstand, Dg.Item(0, i).Value, 1, slpSec, opsSec, tusSec, gem, Verschil)
+                Dim Dag As Double = 1
+                Dim Snel As Double = 0
+                Dim snelheid As String = UitmaakBerekeningen.BerekenSnelheid(inpLostijd.Tekst, Afstand, BasisAfstand, Dg.Item(0, i).Value, 1, slpSec, opsSec, tusSec, Dag, Snel)
 
                 Dg.Item(1, i).Value = snelheid
 
@@ -220,10 +220,8 @@ Public Class FrmSnelheid
     Private Sub btnAfdruk_Click(sender As Object, e As EventArgs) Handles btnAfdruk.Click
         Dim i As Integer
         Dim nRij As Integer
-        Dim Queried As String
+        Dim Lijn As String
         Dim Tekst As String
-        Dim lostijdtimestamp As Long
-        Dim Lostijd As Double
 
         ' Recalculates first, so the printed speeds match the current inputs.
         Bereken()
@@ -232,7 +230,7 @@ Public Class FrmSnelheid
         Pedigree.Init.Printer.FontName = "Courier New"
         Pedigree.Init.Printer.CurrentX = 0
         Pedigree.Init.Printer.CurrentY = 0
-        Pedigree.Init.Printer.Orientation = 1
+        Pedigree.Init.Printer.Orientation = Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.PrinterObjectConstants.vbPRORPortrait
         Pedigree.Init.Printer.FontBold = True
 
 
@@ -247,20 +245,18 @@ Public Class FrmSnelheid
 
         Printen(Gemeente, 4, 2, 12)
 
-        Queried = Wg1 & "/" & Wg2
-        Printen(Queried, 5.5, 2, 12)
+        Lijn = Wg1 & "/" & Wg2
+        Printen(Lijn, 5.5, 2, 12)
 
-        Queried = New String("-"c, 91)
-        Printen(Queried, 7, 2, 10)
+        Lijn = New String("-"c, 91)
+        Printen(Lijn, 7, 2, 10)
 
         Printen(Tekst, 8, 2, 10)
 
-        Queried = New String("-"c, 91)
-        Printen(Queried, 9, 2, 10)
+        Lijn = New String("-"c, 91)
+        Printen(Lijn, 9, 2, 10)
 
         nRij = 10
-        Lostijd = Val(inpLostijd.Tekst)
-        lostijdtimestamp = Int(Lostijd) * 3600 + Int((Lostijd - Int(Lostijd)) * 100) * 60
 
         ' Only filled rows are printed, one line each from row 10, and the closing rule follows
         ' the last one.
@@ -274,8 +270,8 @@ Public Class FrmSnelheid
 
             End If
         Next
-        Queried = New String("-"c, 91)
-        Printen(Queried, nRij, 2, 10)
+        Lijn = New String("-"c, 91)
+        Printen(Lijn, nRij, 2, 10)
         Pedigree.Init.Printer.EndDoc()
 
     End Sub
