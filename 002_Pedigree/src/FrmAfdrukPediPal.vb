@@ -96,7 +96,7 @@ Public Class FrmAfdrukPediPal
         Dim vBestand As String
 
         PDFDocument = New Document
-        Call OpmaakPDFPAlmares()
+        Call OpmaakPDFPalmares()
 
         If Ietsgedrukt = True Then
             vBestand = Trim(InitPedigree.Pat & Init.GoedeBestandsnaam(RingnummerDuif, False)) & "Pal.pdf"
@@ -117,7 +117,7 @@ Public Class FrmAfdrukPediPal
         ' Both layouts go into the same Document, with the pedigree page first and then the
         ' palmares pages.
         Call OpmaakPDFPedigree()
-        Call OpmaakPDFPAlmares()
+        Call OpmaakPDFPalmares()
 
         If Ietsgedrukt = True Then
             vBestand = Trim(InitPedigree.Pat & Init.GoedeBestandsnaam(RingnummerDuif, False)) & "PedPal.pdf"
@@ -253,7 +253,7 @@ Public Class FrmAfdrukPediPal
         End If
     End Sub
 
-    Private Sub OpmaakPDFPAlmares()
+    Private Sub OpmaakPDFPalmares()
         Dim Kper As Int32
         Dim Prec As String
         Dim rij As Double = 120
@@ -297,14 +297,14 @@ Public Class FrmAfdrukPediPal
                     ' Same switch as the column title in ZetHoofdingPalmares; both must test
                     ' ParaBool(19) so the title matches the contents.
                     If InitPedigree.ParaBool(19) = True Then
-                        Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("lokaal").ToString.ToString, 18, "L") & " "
+                        Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("lokaal").ToString, 18, "L") & " "
                     Else
-                        Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("soortwedstrijd").ToString.ToString, 18, "L") & " "
+                        Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("soortwedstrijd").ToString, 18, "L") & " "
                     End If
 
                     Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("aantal").ToString, 6, "R") & " "
                     Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("soort").ToString, 10, "L") & " "
-                    Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("plaats").ToString.ToString, 5, "R") & " "
+                    Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("plaats").ToString, 5, "R") & " "
                     Prec = Prec & Init.Dt.EuroGetal(Str(BerekendeCoef), 7, 4, "R") & " "
                     Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("snelheid").ToString, 12, "R")
 
@@ -428,7 +428,7 @@ Public Class FrmAfdrukPediPal
         If InitPedigree.ParaBool(1) Then Call ZetHoofdingPedigree()
         Call ZetKaders()
         Call ZetPedigree()
-        If (InitPedigree.ParaBool(7) = True And InitPedigree.ParaBool(18) = False) Then Call ZetFotoVaderMoerder()
+        If (InitPedigree.ParaBool(7) = True And InitPedigree.ParaBool(18) = False) Then Call ZetFotoVaderMoeder()
         If InitPedigree.ParaBool(4) Then Call ZetOnderkant()
 
         ' Added last so the text lies over the chart. The label is rotated -40 degrees inside a
@@ -477,7 +477,7 @@ Public Class FrmAfdrukPediPal
             KleurPrestatie(2) = DuifKleurPrestatie
             opzoekring(4) = DuifVader
             opzoekring(5) = DuifMoeder
-            ' The parents' foto1 files become the photos placed by ZetFotoVaderMoerder.
+            ' The parents' foto1 files become the photos placed by ZetFotoVaderMoeder.
             FotoVaderBestand = DuifFoto1Bestand
         End If
         If Leesduif(opzoekring(3)) = True Then
@@ -515,38 +515,37 @@ Public Class FrmAfdrukPediPal
             End If
         Next
     End Sub
-    Private Sub ZetFotoVaderMoerder()
+    Private Sub ZetFotoVaderMoeder()
         Dim vBestand As String = ""
         ' Same offset as the chart: Paramet(1) * 9, plus 150 when the header is printed. For
         ' example, Paramet(1) = 2 with the header gives 168.
         Dim Offset As Int32 = InitPedigree.Paramet(1) * 9
-        Dim Opoffset As Double = Intrekking
         Dim Rij As Int32
-        Dim Kol As Int32
+        Dim Boven As Int32
         ' Height limit for the parent photos, for example 90 * 1.2 = 108 at the largest setting.
-        Dim KolMax As Int32 = 90 * Intrekking
+        Dim HoogteMax As Int32 = 90 * Intrekking
 
         If InitPedigree.ParaBool(1) = True Then Offset = Offset + 150
 
         '-- Foto Vader  --
         Rij = 10
-        ' Kol is used as the image's Y. The father's photo sits near the top of the chart and the
+        ' Boven is the image's Y. The father's photo sits near the top of the chart and the
         ' mother's at 460 * Intrekking, both shifted by Offset. X is fixed at 10.
-        Kol = Rij + Offset
+        Boven = Rij + Offset
 
         vBestand = InitPedigree.PatFotos & FotoVaderBestand
         If vBestand.Trim <> "" Then
             ' File.Exists is False for a missing file and for a folder path, so a pigeon without a
             ' photo name adds nothing.
             If System.IO.File.Exists(vBestand) Then
-                Dim image As New Image(vBestand, 10, Kol)
+                Dim image As New Image(vBestand, 10, Boven)
                 ' Grows the picture in steps of 1% of its own size until it is within one step of
-                ' KolMax, keeping its aspect ratio. For an image 300 high and KolMax 90, the step
+                ' HoogteMax, keeping its aspect ratio. For an image 300 high and HoogteMax 90, the step
                 ' is 3 and the loop stops at 87. The result is height 87 and width 29% of the
                 ' original.
                 Dim h As Single = image.Height / 100
                 Dim w As Single = image.Width / 100
-                While h < KolMax - image.Height / 100
+                While h < HoogteMax - image.Height / 100
                     h += image.Height / 100
                     w += image.Width / 100
                 End While
@@ -559,15 +558,15 @@ Public Class FrmAfdrukPediPal
 
         ' Foto Moeder --
         Rij = 460
-        Kol = (Rij * Opoffset) + Offset
+        Boven = (Rij * Intrekking) + Offset
 
         vBestand = InitPedigree.PatFotos & FotoMoederbestand
         If vBestand.Trim <> "" Then
             If System.IO.File.Exists(vBestand) Then
-                Dim image As New Image(vBestand, 10, Kol)
+                Dim image As New Image(vBestand, 10, Boven)
                 Dim h As Single = image.Height / 100
                 Dim w As Single = image.Width / 100
-                While h < KolMax - image.Height / 100
+                While h < HoogteMax - image.Height / 100
                     h += image.Height / 100
                     w += image.Width / 100
                 End While
@@ -775,29 +774,28 @@ Public Class FrmAfdrukPediPal
 
     End Sub
     ''' <summary>
-    ''' Despite the names, KolomNaarRechts is the vertical position (Rij in PrintPDF) and KolomLijn
-    ''' the horizontal one. Each Y base here (228, 112 and 344, or 195, 15 and 374 with
-    ''' ParaBool(18), and the 140, 70 and 35 steps below) must stay in step with the boxes drawn in
-    ''' ZetKaders, which scale by Intrekking and add Offset the same way.
+    ''' Boven is the vertical position (Rij in PrintPDF) and KolomLijn the horizontal one. Each Y
+    ''' base here (228, 112 and 344, or 195, 15 and 374 with ParaBool(18), and the 140, 70 and 35
+    ''' steps below) must stay in step with the boxes drawn in ZetKaders, which scale by Intrekking
+    ''' and add Offset the same way.
     ''' </summary>
     Private Sub ZetPedigree()
         Dim Kolom As Int32
-        Dim KolomNaarRechts As Int32
+        Dim Boven As Int32
         Dim KolomLijn As Int32
 
         Dim Offset As Int32 = InitPedigree.Paramet(1) * 9
         Dim rij As Int32 = 5
         Dim BoxBreed As Int32 = 130
         Dim BoxLang As Int32 = 800
-        Dim Uitbuiken As Double = Intrekking
         Dim AfstandVerplaats As Double = 1.0
         Dim i As Int16
-        Dim Rondingswaarde As Int32 = 15
+        Dim AantalPrestaties As Int32 = 15
         Dim TelPres As Int16 = 4
 
         ' The pigeon and its parents show 15 performance lines, or 12 when Intrekking is below 0.9
         ' (Paramet(3) 8 or 9). Grandparents show 8 fewer, so 7 or 4.
-        If Intrekking < 0.9 Then Rondingswaarde = 12
+        If Intrekking < 0.9 Then AantalPrestaties = 12
         ' Ancestors 8-15 get 4 lines when Intrekking is 1.1 or more, 3 from 1.0, 2 from 0.85 and 1
         ' below that. For example, Paramet(3) = 6 gives 0.95 and 2 lines. Each test overrides the
         ' one before, so they must stay in descending order.
@@ -814,14 +812,14 @@ Public Class FrmAfdrukPediPal
             If opzoekring(1).Trim <> "" Then
                 If Leesduif(opzoekring(1)) = True Then
                     Kolom = 195
-                    KolomNaarRechts = Kolom * Uitbuiken + Offset
+                    Boven = Kolom * Intrekking + Offset
                     KolomLijn = 3
-                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + (102 * AfstandVerplaats))
-                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
-                    Call PrintPDF(DuifKleur, KolomNaarRechts + 23, KolomLijn, 8)
-                    For i = 1 To Rondingswaarde
-                        Call PrintPDF(DuifPres(i), KolomNaarRechts + 23 + (i * 8.7), KolomLijn, 8)
+                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + (102 * AfstandVerplaats))
+                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
+                    Call PrintPDF(DuifKleur, Boven + 23, KolomLijn, 8)
+                    For i = 1 To AantalPrestaties
+                        Call PrintPDF(DuifPres(i), Boven + 23 + (i * 8.7), KolomLijn, 8)
                     Next
                 End If
             End If
@@ -829,38 +827,38 @@ Public Class FrmAfdrukPediPal
             '== Tweede kolom ==
             If opzoekring(2).Trim <> "" Then
                 Kolom = 15
-                KolomNaarRechts = Kolom * Uitbuiken + Offset
+                Boven = Kolom * Intrekking + Offset
                 KolomLijn = 17 * AfstandVerplaats
                 If Leesduif(opzoekring(2)) = True Then
-                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
-                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
-                    Call PrintPDF(DuifKleur, KolomNaarRechts + 23, KolomLijn, 8)
-                    For i = 1 To Rondingswaarde
-                        Call PrintPDF(DuifPres(i), KolomNaarRechts + 23 + (i * 8.7), KolomLijn, 8)
+                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
+                    Call PrintPDF(DuifKleur, Boven + 23, KolomLijn, 8)
+                    For i = 1 To AantalPrestaties
+                        Call PrintPDF(DuifPres(i), Boven + 23 + (i * 8.7), KolomLijn, 8)
                     Next
                 Else
-                    Call PrintPDF(opzoekring(2), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(1, KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(opzoekring(2), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(1, Boven + 2, KolomLijn + (100 * AfstandVerplaats))
                 End If
             End If
 
             '== Derde kolom ==
             If opzoekring(3).Trim <> "" Then
                 Kolom = 374
-                KolomNaarRechts = Kolom * Uitbuiken + Offset
+                Boven = Kolom * Intrekking + Offset
                 KolomLijn = 17 * AfstandVerplaats
                 If Leesduif(opzoekring(3)) = True Then
-                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
-                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
-                    Call PrintPDF(DuifKleur, KolomNaarRechts + 23, KolomLijn, 8)
-                    For i = 1 To Rondingswaarde
-                        Call PrintPDF(DuifPres(i), KolomNaarRechts + 23 + (i * 8.7), KolomLijn, 8)
+                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
+                    Call PrintPDF(DuifKleur, Boven + 23, KolomLijn, 8)
+                    For i = 1 To AantalPrestaties
+                        Call PrintPDF(DuifPres(i), Boven + 23 + (i * 8.7), KolomLijn, 8)
                     Next
                 Else
-                    Call PrintPDF(opzoekring(3), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(2, KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(opzoekring(3), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(2, Boven + 2, KolomLijn + (100 * AfstandVerplaats))
                 End If
             End If
         Else
@@ -868,14 +866,14 @@ Public Class FrmAfdrukPediPal
             If opzoekring(1).Trim <> "" Then
                 If Leesduif(opzoekring(1)) = True Then
                     Kolom = 228
-                    KolomNaarRechts = Kolom * Uitbuiken + Offset
+                    Boven = Kolom * Intrekking + Offset
                     KolomLijn = 3
-                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + (102 * AfstandVerplaats))
-                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
-                    Call PrintPDF(DuifKleur, KolomNaarRechts + 23, KolomLijn, 8)
-                    For i = 1 To Rondingswaarde
-                        Call PrintPDF(DuifPres(i), KolomNaarRechts + 23 + (i * 9), KolomLijn, 8)
+                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + (102 * AfstandVerplaats))
+                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
+                    Call PrintPDF(DuifKleur, Boven + 23, KolomLijn, 8)
+                    For i = 1 To AantalPrestaties
+                        Call PrintPDF(DuifPres(i), Boven + 23 + (i * 9), KolomLijn, 8)
                     Next
                 End If
             End If
@@ -883,39 +881,39 @@ Public Class FrmAfdrukPediPal
             '== Tweede kolom ==
             If opzoekring(2).Trim <> "" Then
                 Kolom = 112
-                KolomNaarRechts = Kolom * Uitbuiken + Offset
+                Boven = Kolom * Intrekking + Offset
                 KolomLijn = 17 * AfstandVerplaats
                 If Leesduif(opzoekring(2)) = True Then
-                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
-                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
-                    Call PrintPDF(DuifKleur, KolomNaarRechts + 23, KolomLijn, 8)
-                    For i = 1 To Rondingswaarde
-                        Call PrintPDF(DuifPres(i), KolomNaarRechts + 23 + (i * 9), KolomLijn, 8)
+                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
+                    Call PrintPDF(DuifKleur, Boven + 23, KolomLijn, 8)
+                    For i = 1 To AantalPrestaties
+                        Call PrintPDF(DuifPres(i), Boven + 23 + (i * 9), KolomLijn, 8)
                     Next
                 Else
-                    Call PrintPDF(opzoekring(2), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(1, KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(opzoekring(2), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(1, Boven + 2, KolomLijn + (100 * AfstandVerplaats))
                 End If
             End If
 
             '== Derde kolom ==
             If opzoekring(3).Trim <> "" Then
                 Kolom = 344
-                KolomNaarRechts = Kolom * Uitbuiken + Offset
+                Boven = Kolom * Intrekking + Offset
                 KolomLijn = 17 * AfstandVerplaats
                 If Leesduif(opzoekring(3)) = True Then
 
-                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
-                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
-                    Call PrintPDF(DuifKleur, KolomNaarRechts + 23, KolomLijn, 8)
-                    For i = 1 To Rondingswaarde
-                        Call PrintPDF(DuifPres(i), KolomNaarRechts + 23 + (i * 9), KolomLijn, 8)
+                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
+                    Call PrintPDF(DuifKleur, Boven + 23, KolomLijn, 8)
+                    For i = 1 To AantalPrestaties
+                        Call PrintPDF(DuifPres(i), Boven + 23 + (i * 9), KolomLijn, 8)
                     Next
                 Else
-                    Call PrintPDF(opzoekring(3), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(2, KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(opzoekring(3), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(2, Boven + 2, KolomLijn + (100 * AfstandVerplaats))
                 End If
             End If
         End If
@@ -923,26 +921,26 @@ Public Class FrmAfdrukPediPal
         '== vierde t/m zevende kolom ==
         For Kolom = 4 To 7
             ' Grandparent Y bases are 140 apart (15, 155, 295 and 435) before scaling.
-            KolomNaarRechts = 15 + ((Kolom - 4) * 140)
-            KolomNaarRechts = (KolomNaarRechts * Uitbuiken) + Offset
+            Boven = 15 + ((Kolom - 4) * 140)
+            Boven = (Boven * Intrekking) + Offset
             KolomLijn = 162 * AfstandVerplaats
             If opzoekring(Kolom).Trim <> "" Then
                 If Leesduif(opzoekring(Kolom)) = True Then
-                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
-                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
-                    Call PrintPDF(DuifKleur, KolomNaarRechts + 23, KolomLijn, 8)
-                    For i = 1 To Rondingswaarde - 8
-                        Call PrintPDF(DuifPres(i), KolomNaarRechts + 23 + (i * 9), KolomLijn, 8)
+                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
+                    Call PrintPDF(DuifKleur, Boven + 23, KolomLijn, 8)
+                    For i = 1 To AantalPrestaties - 8
+                        Call PrintPDF(DuifPres(i), Boven + 23 + (i * 9), KolomLijn, 8)
                     Next
                 Else
                     ' Ancestor not in the database: only the ring is printed, and the sex symbol
                     ' follows from the position. Even indices are fathers and odd ones mothers.
-                    Call PrintPDF(opzoekring(Kolom), KolomNaarRechts + 2, KolomLijn, 12)
+                    Call PrintPDF(opzoekring(Kolom), Boven + 2, KolomLijn, 12)
                     If Kolom / 2 = Int(Kolom / 2) Then
-                        Call ZetSymboolGeslacht(1, KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
+                        Call ZetSymboolGeslacht(1, Boven + 2, KolomLijn + (100 * AfstandVerplaats))
                     Else
-                        Call ZetSymboolGeslacht(2, KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
+                        Call ZetSymboolGeslacht(2, Boven + 2, KolomLijn + (100 * AfstandVerplaats))
                     End If
                 End If
             End If
@@ -951,24 +949,24 @@ Public Class FrmAfdrukPediPal
         '== achtste t/m vijftiende kolom ==
         For Kolom = 8 To 15
             ' Y bases are 5, 75, ... 495, 70 apart, which is half the grandparent spacing.
-            KolomNaarRechts = 5 + ((Kolom - 8) * 70)
-            KolomNaarRechts = KolomNaarRechts * Uitbuiken + Offset
+            Boven = 5 + ((Kolom - 8) * 70)
+            Boven = Boven * Intrekking + Offset
             KolomLijn = 303 * AfstandVerplaats
             If opzoekring(Kolom).Trim <> "" Then
                 If Leesduif(opzoekring(Kolom)) = True Then
-                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                    Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
-                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
-                    Call PrintPDF(DuifKleur, KolomNaarRechts + 23, KolomLijn, 8)
+                    Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                    Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + (100 * AfstandVerplaats))
+                    Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
+                    Call PrintPDF(DuifKleur, Boven + 23, KolomLijn, 8)
                     For i = 1 To TelPres
-                        Call PrintPDF(DuifPres(i), KolomNaarRechts + 23 + (i * 9), KolomLijn, 8)
+                        Call PrintPDF(DuifPres(i), Boven + 23 + (i * 9), KolomLijn, 8)
                     Next
                 Else
-                    Call PrintPDF(opzoekring(Kolom), KolomNaarRechts + 2, KolomLijn, 12)
+                    Call PrintPDF(opzoekring(Kolom), Boven + 2, KolomLijn, 12)
                     If Kolom / 2 = Int(Kolom / 2) Then
-                        Call ZetSymboolGeslacht(1, KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
+                        Call ZetSymboolGeslacht(1, Boven + 2, KolomLijn + (100 * AfstandVerplaats))
                     Else
-                        Call ZetSymboolGeslacht(2, KolomNaarRechts + 2, KolomLijn + (100 * AfstandVerplaats))
+                        Call ZetSymboolGeslacht(2, Boven + 2, KolomLijn + (100 * AfstandVerplaats))
                     End If
                 End If
             End If
@@ -981,36 +979,36 @@ Public Class FrmAfdrukPediPal
                 ' Fathers (even k) start at 4 + (k - 16) * 35, giving 4, 74, 144 and so on. The
                 ' odd loop below uses 2 + (k - 16) * 35, so index 17 lands at 37. This matches the
                 ' box pair at 5 and 35 in ZetKaders.
-                KolomNaarRechts = 4 + ((Kolom - 16) * 35)
-                KolomNaarRechts = (KolomNaarRechts * Uitbuiken) + Offset
+                Boven = 4 + ((Kolom - 16) * 35)
+                Boven = (Boven * Intrekking) + Offset
                 ' AfstandVerplaats is always 1.0 in this block, because it only runs when
                 ' Paramet(2) is not 3. That is why X stays 443 and the symbol offset is a plain
                 ' 100.
                 KolomLijn = 443
                 If opzoekring(Kolom).Trim <> "" Then
                     If Leesduif(opzoekring(Kolom)) = True Then
-                        Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                        Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + 100)
-                        Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
+                        Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                        Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + 100)
+                        Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
                     Else
-                        Call PrintPDF(opzoekring(Kolom), KolomNaarRechts + 2, KolomLijn, 12)
-                        Call ZetSymboolGeslacht(1, KolomNaarRechts + 2, KolomLijn + 100)
+                        Call PrintPDF(opzoekring(Kolom), Boven + 2, KolomLijn, 12)
+                        Call ZetSymboolGeslacht(1, Boven + 2, KolomLijn + 100)
                     End If
                 End If
             Next
 
             For Kolom = 17 To 31 Step 2
-                KolomNaarRechts = 2 + ((Kolom - 16) * 35)
-                KolomNaarRechts = (KolomNaarRechts * Uitbuiken) + Offset
+                Boven = 2 + ((Kolom - 16) * 35)
+                Boven = (Boven * Intrekking) + Offset
                 KolomLijn = 443
                 If opzoekring(Kolom).Trim <> "" Then
                     If Leesduif(opzoekring(Kolom)) = True Then
-                        Call PrintPDF(DuifringLand(DuifRing, DuifLand), KolomNaarRechts + 2, KolomLijn, 12)
-                        Call ZetSymboolGeslacht(Val(DuifGeslacht), KolomNaarRechts + 2, KolomLijn + 100)
-                        Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), KolomNaarRechts + 14, KolomLijn, 8)
+                        Call PrintPDF(DuifringLand(DuifRing, DuifLand), Boven + 2, KolomLijn, 12)
+                        Call ZetSymboolGeslacht(Val(DuifGeslacht), Boven + 2, KolomLijn + 100)
+                        Call PrintPDF(Strings.Left(DuifNaam.Trim, 26), Boven + 14, KolomLijn, 8)
                     Else
-                        Call PrintPDF(opzoekring(Kolom), KolomNaarRechts + 2, KolomLijn, 12)
-                        Call ZetSymboolGeslacht(2, KolomNaarRechts + 2, KolomLijn + 100)
+                        Call PrintPDF(opzoekring(Kolom), Boven + 2, KolomLijn, 12)
+                        Call ZetSymboolGeslacht(2, Boven + 2, KolomLijn + 100)
                     End If
                 End If
             Next
@@ -1032,14 +1030,14 @@ Public Class FrmAfdrukPediPal
     ''' <summary>
     ''' Draws the coloured boxes and connector lines of the chart. Rectangle takes X, Y, width and
     ''' height. X marks the generation: 1 for the pigeon, 15 for the parents, then 160, 300 and 440,
-    ''' times AfstandVerplaats. KolomNaarRechts is the Y. Heights and Y positions scale with
+    ''' times AfstandVerplaats. Boven is the Y. Heights and Y positions scale with
     ''' Intrekking and then get Offset added.
     ''' </summary>
     Private Sub ZetKaders()
         Dim Kolom As Int32
-        Dim KolomNaarRechts As Int32
+        Dim Boven As Int32
         Dim KolomLijn As Int32
-        Dim VerplaatsNaarRechts As Int32
+        Dim Onder As Int32
 
         Dim box As Rectangle
         Dim sLine As Line
@@ -1047,11 +1045,10 @@ Public Class FrmAfdrukPediPal
         Dim Offset As Int32 = InitPedigree.Paramet(1) * 9
         Dim BoxBreed As Int32 = 130
         Dim BoxLang As Int32 = 800
-        Dim Intrekking As Double = Me.Intrekking
         Dim AfstandVerplaats As Double = 1.0
-        Dim ItemNib As Short
+        Dim Positie As Short
         Dim Kleur(32) As Color
-        Dim teks As String
+        Dim PrestatieKleur As String
 
         If Val(DuifGeslacht) = 1 Then
             Kleur(1) = New WebColor(My.Settings.BoxkleurMannelijk)
@@ -1062,20 +1059,20 @@ Public Class FrmAfdrukPediPal
         ' A stored prestatiekleur is handed to WebColor as it stands. Without one, even positions
         ' get the male box colour and odd positions the female one. Position 1 keeps the colour
         ' for its own sex unless it has a stored colour.
-        For ItemNib = 1 To 32
-            teks = KleurPrestatie(ItemNib)
+        For Positie = 1 To 32
+            PrestatieKleur = KleurPrestatie(Positie)
 
-            Select Case teks.ToUpper()
+            Select Case PrestatieKleur.ToUpper()
                 Case "INFO", "NOTHING", ""
-                    If ItemNib <> 1 Then
-                        If ItemNib / 2 = Int(ItemNib / 2) Then
-                            Kleur(ItemNib) = New WebColor(My.Settings.BoxkleurMannelijk)
+                    If Positie <> 1 Then
+                        If Positie / 2 = Int(Positie / 2) Then
+                            Kleur(Positie) = New WebColor(My.Settings.BoxkleurMannelijk)
                         Else
-                            Kleur(ItemNib) = New WebColor(My.Settings.BoxkleurVrouwelijk)
+                            Kleur(Positie) = New WebColor(My.Settings.BoxkleurVrouwelijk)
                         End If
                     End If
                 Case Else
-                    Kleur(ItemNib) = New WebColor(teks)
+                    Kleur(Positie) = New WebColor(PrestatieKleur)
             End Select
         Next
 
@@ -1095,57 +1092,57 @@ Public Class FrmAfdrukPediPal
         If InitPedigree.Paramet(2) <> 3 Then    '3 = Volledige uitwaaiering
             '== Vier verticale rijen onderaan ==
             Kolom = 5
-            For ItemNib = 16 To 31
-                KolomNaarRechts = (Kolom + (((ItemNib - 16) \ 2) * 70)) * Intrekking + Offset
+            For Positie = 16 To 31
+                Boven = (Kolom + (((Positie - 16) \ 2) * 70)) * Intrekking + Offset
                 KolomLijn = 30 * Intrekking
 
-                box = New Rectangle(440, KolomNaarRechts, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(ItemNib), 1, LineStyle.Solid)
+                box = New Rectangle(440, Boven, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(Positie), 1, LineStyle.Solid)
                 box.CornerRadius = MyCorRad
                 MyPage.Elements.Add(box)
                 ' Moving the loop counter on here makes each pass draw a father and mother pair.
                 ' The loop runs 8 times (16, 18, ... 30), and Kleur is read for both indices. With
-                ' p = (ItemNib - 16) \ 2, the pair sits at Y (5 + p * 70) * Intrekking, and the
+                ' p = (Positie - 16) \ 2, the pair sits at Y (5 + p * 70) * Intrekking, and the
                 ' mother box is 30 * Intrekking lower.
-                ItemNib = ItemNib + 1
+                Positie = Positie + 1
 
-                sLine = New Line(430, KolomNaarRechts + 15, 440, KolomNaarRechts + 15, 1, Grayscale.Black, LineStyle.Solid)
+                sLine = New Line(430, Boven + 15, 440, Boven + 15, 1, Grayscale.Black, LineStyle.Solid)
                 MyPage.Elements.Add(sLine)
 
-                box = New Rectangle(440, KolomNaarRechts + (30 * Intrekking), BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(ItemNib), 1, LineStyle.Solid)
+                box = New Rectangle(440, Boven + (30 * Intrekking), BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(Positie), 1, LineStyle.Solid)
                 box.CornerRadius = MyCorRad
                 MyPage.Elements.Add(box)
 
-                sLine = New Line(430, KolomNaarRechts + (45 * Intrekking), 440, KolomNaarRechts + (45 * Intrekking), 1, Grayscale.Black, LineStyle.Solid)
+                sLine = New Line(430, Boven + (45 * Intrekking), 440, Boven + (45 * Intrekking), 1, Grayscale.Black, LineStyle.Solid)
                 MyPage.Elements.Add(sLine)
 
-                KolomNaarRechts = (Kolom + (((ItemNib - 16) \ 2) * 70) + 30) * Intrekking + Offset
+                Boven = (Kolom + (((Positie - 16) \ 2) * 70) + 30) * Intrekking + Offset
             Next
         End If
 
         '== Vier verticale rijen halverwege ==
         Kolom = 5
-        For ItemNib = 8 To 15
-            KolomNaarRechts = (Kolom + ((ItemNib - 8) * 70)) * Intrekking + Offset
+        For Positie = 8 To 15
+            Boven = (Kolom + ((Positie - 8) * 70)) * Intrekking + Offset
             KolomLijn = 60 * Intrekking
 
             ' Boxes are 60 high and 70 apart, leaving a 10 gap before scaling. Each stub at X
             ' 290-300 meets its box 30 down, at the middle.
-            box = New Rectangle(300 * AfstandVerplaats, KolomNaarRechts, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(ItemNib), 1, LineStyle.Solid)
+            box = New Rectangle(300 * AfstandVerplaats, Boven, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(Positie), 1, LineStyle.Solid)
             box.CornerRadius = MyCorRad
             MyPage.Elements.Add(box)
 
-            KolomNaarRechts = (Kolom + ((ItemNib - 8) * 70) + 30) * Intrekking + Offset
-            sLine = New Line(290 * AfstandVerplaats, KolomNaarRechts, 300 * AfstandVerplaats, KolomNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+            Boven = (Kolom + ((Positie - 8) * 70) + 30) * Intrekking + Offset
+            sLine = New Line(290 * AfstandVerplaats, Boven, 300 * AfstandVerplaats, Boven, 1, Grayscale.Black, LineStyle.Solid)
             MyPage.Elements.Add(sLine)
         Next
 
         '== De bovensten rij ==
         Kolom = 15
-        For ItemNib = 4 To 7
-            KolomNaarRechts = (Kolom + ((ItemNib - 4) * 140)) * Intrekking + Offset
+        For Positie = 4 To 7
+            Boven = (Kolom + ((Positie - 4) * 140)) * Intrekking + Offset
             KolomLijn = 110 * Intrekking
             ' Grandparent boxes are 110 high and 140 apart before scaling.
-            box = New Rectangle(160 * AfstandVerplaats, KolomNaarRechts, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(ItemNib), 1, LineStyle.Solid)
+            box = New Rectangle(160 * AfstandVerplaats, Boven, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(Positie), 1, LineStyle.Solid)
             box.CornerRadius = MyCorRad
             MyPage.Elements.Add(box)
 
@@ -1153,52 +1150,52 @@ Public Class FrmAfdrukPediPal
 
         '== Lijnen van eerste kleine rij naar rij 4 - 5 - 6 - 7 ==
 
-        KolomNaarRechts = (Kolom + 98) * Intrekking + Offset
+        Boven = (Kolom + 98) * Intrekking + Offset
         ' One connector per grandparent, running from the parent boxes' right edge (15 + 130 =
         ' 145) to the grandparent column at 160. The Y bases 113, 175, 385 and 447 each fall
         ' inside one grandparent box (15-125, 155-265, 295-405, 435-545). Kolom is still 15 from
         ' the loop above.
-        sLine = New Line(145 * AfstandVerplaats, KolomNaarRechts, 160 * AfstandVerplaats, KolomNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+        sLine = New Line(145 * AfstandVerplaats, Boven, 160 * AfstandVerplaats, Boven, 1, Grayscale.Black, LineStyle.Solid)
         MyPage.Elements.Add(sLine)
 
-        KolomNaarRechts = (Kolom + 160) * Intrekking + Offset
-        sLine = New Line(145 * AfstandVerplaats, KolomNaarRechts, 160 * AfstandVerplaats, KolomNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+        Boven = (Kolom + 160) * Intrekking + Offset
+        sLine = New Line(145 * AfstandVerplaats, Boven, 160 * AfstandVerplaats, Boven, 1, Grayscale.Black, LineStyle.Solid)
         MyPage.Elements.Add(sLine)
 
-        KolomNaarRechts = (Kolom + 370) * Intrekking + Offset
-        sLine = New Line(145 * AfstandVerplaats, KolomNaarRechts, 160 * AfstandVerplaats, KolomNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+        Boven = (Kolom + 370) * Intrekking + Offset
+        sLine = New Line(145 * AfstandVerplaats, Boven, 160 * AfstandVerplaats, Boven, 1, Grayscale.Black, LineStyle.Solid)
         MyPage.Elements.Add(sLine)
 
-        KolomNaarRechts = (Kolom + 432) * Intrekking + Offset
-        sLine = New Line(145 * AfstandVerplaats, KolomNaarRechts, 160 * AfstandVerplaats, KolomNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+        Boven = (Kolom + 432) * Intrekking + Offset
+        sLine = New Line(145 * AfstandVerplaats, Boven, 160 * AfstandVerplaats, Boven, 1, Grayscale.Black, LineStyle.Solid)
         MyPage.Elements.Add(sLine)
 
         If InitPedigree.ParaBool(18) = True Then
             '== onderste rij EEN KLEIN VIERKANTJE ==
             Kolom = 15
-            KolomNaarRechts = Kolom * Intrekking + Offset
+            Boven = Kolom * Intrekking + Offset
             KolomLijn = 170 * Intrekking
 
-            box = New Rectangle(15 * AfstandVerplaats, KolomNaarRechts, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(2), 1, LineStyle.Solid)
+            box = New Rectangle(15 * AfstandVerplaats, Boven, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(2), 1, LineStyle.Solid)
             box.CornerRadius = MyCorRad
             MyPage.Elements.Add(box)
 
             '== kader van de duif ==
             Kolom = 194
-            KolomNaarRechts = Kolom * Intrekking + Offset
+            Boven = Kolom * Intrekking + Offset
             KolomLijn = 172 * Intrekking
 
             ' The pigeon's box starts at X 1 and is 3 wider than the others.
-            box = New Rectangle(1, KolomNaarRechts, (BoxBreed + 3) * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(1), 1, LineStyle.Solid)
+            box = New Rectangle(1, Boven, (BoxBreed + 3) * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(1), 1, LineStyle.Solid)
             box.CornerRadius = MyCorRad
             MyPage.Elements.Add(box)
 
             '== onderste rij EEN GROOT VIERKANT ==
             Kolom = 374
-            KolomNaarRechts = Kolom * Intrekking + Offset
+            Boven = Kolom * Intrekking + Offset
             KolomLijn = 172 * Intrekking
 
-            box = New Rectangle(15 * AfstandVerplaats, KolomNaarRechts, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(3), 1, LineStyle.Solid)
+            box = New Rectangle(15 * AfstandVerplaats, Boven, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(3), 1, LineStyle.Solid)
             box.CornerRadius = MyCorRad
             MyPage.Elements.Add(box)
 
@@ -1207,41 +1204,41 @@ Public Class FrmAfdrukPediPal
             ' Vertical joins at X 80. The father box runs from 15 to 185 (height 170), the join
             ' from 185 to 193, and the pigeon's box starts at 194. The second join reaches the
             ' mother box at 374.
-            KolomNaarRechts = Kolom * Intrekking + Offset
-            VerplaatsNaarRechts = (Kolom + 8) * Intrekking + Offset
-            sLine = New Line(80, KolomNaarRechts, 80, VerplaatsNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+            Boven = Kolom * Intrekking + Offset
+            Onder = (Kolom + 8) * Intrekking + Offset
+            sLine = New Line(80, Boven, 80, Onder, 1, Grayscale.Black, LineStyle.Solid)
             MyPage.Elements.Add(sLine)
 
             '== lijn van drie rijen vierkantjes naar eén klein vierkant ==
             Kolom = 365
-            KolomNaarRechts = Kolom * Intrekking + Offset
-            VerplaatsNaarRechts = (Kolom + 8) * Intrekking + Offset
-            sLine = New Line(80, KolomNaarRechts, 80, VerplaatsNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+            Boven = Kolom * Intrekking + Offset
+            Onder = (Kolom + 8) * Intrekking + Offset
+            sLine = New Line(80, Boven, 80, Onder, 1, Grayscale.Black, LineStyle.Solid)
             MyPage.Elements.Add(sLine)
         Else
             '== Twee grote kaders
             Kolom = 109
-            KolomNaarRechts = Kolom * Intrekking + Offset
+            Boven = Kolom * Intrekking + Offset
             KolomLijn = 110 * Intrekking
 
-            box = New Rectangle(15 * AfstandVerplaats, KolomNaarRechts, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(2), 1, LineStyle.Solid)
+            box = New Rectangle(15 * AfstandVerplaats, Boven, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(2), 1, LineStyle.Solid)
             box.CornerRadius = MyCorRad
             MyPage.Elements.Add(box)
 
             Kolom = 225
-            KolomNaarRechts = Kolom * Intrekking + Offset
+            Boven = Kolom * Intrekking + Offset
             KolomLijn = 110 * Intrekking
 
-            box = New Rectangle(1, KolomNaarRechts, (BoxBreed + 3) * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(1), 1, LineStyle.Solid)
+            box = New Rectangle(1, Boven, (BoxBreed + 3) * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(1), 1, LineStyle.Solid)
             box.CornerRadius = MyCorRad
             MyPage.Elements.Add(box)
 
             '== onderste rij een groot vierkant ==
             Kolom = 341
-            KolomNaarRechts = Kolom * Intrekking + Offset
+            Boven = Kolom * Intrekking + Offset
             KolomLijn = 110 * Intrekking
 
-            box = New Rectangle(15 * AfstandVerplaats, KolomNaarRechts, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(3), 1, LineStyle.Solid)
+            box = New Rectangle(15 * AfstandVerplaats, Boven, BoxBreed * AfstandVerplaats, KolomLijn, Grayscale.Black, Kleur(3), 1, LineStyle.Solid)
             box.CornerRadius = MyCorRad
             MyPage.Elements.Add(box)
 
@@ -1249,16 +1246,16 @@ Public Class FrmAfdrukPediPal
             Kolom = 219
             ' The father box runs from 109 to 219, and the join ends at 225 where the pigeon's box
             ' starts. The pigeon's box ends at 335, and the mother box starts at 341.
-            KolomNaarRechts = Kolom * Intrekking + Offset
-            VerplaatsNaarRechts = (Kolom + 6) * Intrekking + Offset
-            sLine = New Line(80, KolomNaarRechts, 80, VerplaatsNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+            Boven = Kolom * Intrekking + Offset
+            Onder = (Kolom + 6) * Intrekking + Offset
+            sLine = New Line(80, Boven, 80, Onder, 1, Grayscale.Black, LineStyle.Solid)
             MyPage.Elements.Add(sLine)
 
             '== lijn van rij eén  van raam 3 + 4 naar onderste raam ==
             Kolom = 335
-            KolomNaarRechts = Kolom * Intrekking + Offset
-            VerplaatsNaarRechts = (Kolom + 6) * Intrekking + Offset
-            sLine = New Line(80, KolomNaarRechts, 80, VerplaatsNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+            Boven = Kolom * Intrekking + Offset
+            Onder = (Kolom + 6) * Intrekking + Offset
+            sLine = New Line(80, Boven, 80, Onder, 1, Grayscale.Black, LineStyle.Solid)
             MyPage.Elements.Add(sLine)
         End If
 
@@ -1267,9 +1264,9 @@ Public Class FrmAfdrukPediPal
             Kolom = 560
             ' Bottom rule at 560 * Intrekking + Offset. For example, Intrekking 1.0 with
             ' Paramet(1) = 1 and the header shown gives 560 + 159 = 719.
-            KolomNaarRechts = (Kolom * Intrekking + Offset)
+            Boven = (Kolom * Intrekking + Offset)
 
-            sLine = New Line(1, KolomNaarRechts, 575, KolomNaarRechts, 1, Grayscale.Black, LineStyle.Solid)
+            sLine = New Line(1, Boven, 575, Boven, 1, Grayscale.Black, LineStyle.Solid)
             MyPage.Elements.Add(sLine)
         End If
     End Sub
@@ -1308,11 +1305,11 @@ Public Class FrmAfdrukPediPal
                     Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("datum").ToString, 8, "L") & " "
                     ' Always the soortwedstrijd column here, matching the Soort header in
                     ' ZetHoofdingFiche; ParaBool(19) is not consulted.
-                    Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("soortwedstrijd").ToString.ToString, 18, "L") & " "
+                    Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("soortwedstrijd").ToString, 18, "L") & " "
 
                     Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("aantal").ToString, 6, "R") & " "
                     Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("soort").ToString, 10, "L") & " "
-                    Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("plaats").ToString.ToString, 5, "R") & " "
+                    Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("plaats").ToString, 5, "R") & " "
                     Prec = Prec & Init.Dt.EuroGetal(Str(BerekendeCoef), 7, 4, "R") & " "
                     Prec = Prec & Init.Dt.FnLRC(Tafel.Rows(Kper).Item("snelheid").ToString, 12, "R")
 
