@@ -125,8 +125,8 @@ Public Class FrmKweek
             If dt.Rows.Count > 0 Then
                 RecordNummer = dt.Rows(0).Item("recordnummer").ToString          'recordnummer met g (ook gevonden)
                 inpNummer.Tekst = dt.Rows(0).Item("Nummer").ToString             'Nummer met kweek
-                inpNaam.Tekst = dt.Rows(0).Item("naam").ToString             'Nummer met kweek
-                inpVader.Tekst = dt.Rows(0).Item("vader").ToString             'Nummer met kweek
+                inpNaam.Tekst = dt.Rows(0).Item("naam").ToString
+                inpVader.Tekst = dt.Rows(0).Item("vader").ToString
                 inpMoeder.Tekst = dt.Rows(0).Item("moeder").ToString
                 inpTekst1.Tekst = dt.Rows(0).Item("tekst1").ToString
                 inpTekst2.Tekst = dt.Rows(0).Item("tekst2").ToString
@@ -300,16 +300,16 @@ Public Class FrmKweek
         Dim _cmd As String = ""
         Dim dt As DataTable
         Dim aantalRecords As Integer
-        Dim lbl_ringNummer As String
+        Dim Ringnummer As String
         Dim _geslacht As String
         For i = 0 To 299
 
             '-- Nu de kweek opbouwen ---------------------
-            lbl_ringNummer = dg.Item(2, i).Value.ToString.Trim
-            If lbl_ringNummer = "" Then GoTo NextI
+            Ringnummer = dg.Item(2, i).Value.ToString.Trim
+            If Ringnummer = "" Then GoTo NextI
 
             '-- Eerstr kijken of er geen vroegere versie is -----------------------
-            dt = Pedigree.Init.RunQuery(DataBestand, "select * from duiven where ringnummer='" & lbl_ringNummer.Replace("'", "''") & "' ", False, Nothing)
+            dt = Pedigree.Init.RunQuery(DataBestand, "select * from duiven where ringnummer='" & Ringnummer.Replace("'", "''") & "' ", False, Nothing)
             aantalRecords = dt.Rows.Count
             dt = Nothing
 
@@ -409,7 +409,6 @@ NextI:
         dt = Pedigree.Init.RunQuery(DataBestand, _cmd, False, Nothing)
         If dt.Rows.Count > 0 Then BestaatRecord = True
         dt = Nothing
-        BestaatRecord = BestaatRecord
     End Function
 
     Private Sub btnVolgende_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVolgende.Click
@@ -517,8 +516,8 @@ NextI:
         panKnoppenRechts.Enabled = False
         panKnoppen.Enabled = False
         btnEinde.Enabled = False
-        dg.StartRijIndex = CType(1, Short)
-        dg.StartKolIndex = CType(1, Short)
+        dg.StartRijIndex = 1
+        dg.StartKolIndex = 1
 
     End Sub
     Private Sub btnVerwijderen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVerwijderen.Click
@@ -725,7 +724,7 @@ NextI:
         Printer.FontName = "Courier New"
         Printer.CurrentX = 0
         Printer.CurrentY = 0
-        Printer.Orientation = 1
+        Printer.Orientation = Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.PrinterObjectConstants.vbPRORPortrait
         Printer.FontBold = True
 
         '-- Dit is het begin van de pagina (koppen enzo ) -----------------------------------------------------------
@@ -738,43 +737,43 @@ NextI:
         Printen(Tekst, Rij, Kol, FontGrote)
 
         Tekst = New String("-", LengteLijntje)
-        FontGrote = 2 : Kol = 2 : Rij = 10
-        Printen(Tekst, FontGrote, Kol, Rij)
+        Rij = 2 : Kol = 2 : FontGrote = 10
+        Printen(Tekst, Rij, Kol, FontGrote)
 
         Tekst = inpNummer.Tekst & " " & inpNaam.Tekst.Trim
         Rij = 3 : Kol = 2 : FontGrote = 10
         Printen(Tekst, Rij, Kol, FontGrote)
 
         Tekst = trimTaal("Vader  : \Père :", Pedigree.Init.Taalcode) & inpVader.Tekst & "   " & lblVadernaam.Text
-        FontGrote = 4 : Kol = 2 : Rij = 10
-        Printen(Tekst, FontGrote, Kol, Rij)
+        Rij = 4 : Kol = 2 : FontGrote = 10
+        Printen(Tekst, Rij, Kol, FontGrote)
 
         Tekst = trimTaal("Moeder : \Mère :", Pedigree.Init.Taalcode) & inpMoeder.Tekst & "   " & lblMoedernaam.Text
         Rij = 5 : Kol = 2 : FontGrote = 10
         Printen(Tekst, Rij, Kol, FontGrote)
 
         Tekst = New String("-", LengteLijntje)
-        FontGrote = 6 : Kol = 2 : Rij = 10
-        Printen(Tekst, FontGrote, Kol, Rij)
+        Rij = 6 : Kol = 2 : FontGrote = 10
+        Printen(Tekst, Rij, Kol, FontGrote)
 
         Rij = 7 : Kol = 2 : FontGrote = 10
         Printen(inpTekst1.Tekst, Rij, Kol, FontGrote)
 
-        FontGrote = 8 : Kol = 2 : Rij = 10
-        Printen(inpTekst2.Tekst, FontGrote, Kol, Rij)
+        Rij = 8 : Kol = 2 : FontGrote = 10
+        Printen(inpTekst2.Tekst, Rij, Kol, FontGrote)
 
         Rij = 9 : Kol = 2 : FontGrote = 10
         Printen(inpTekst3.Tekst, Rij, Kol, FontGrote)
 
-        FontGrote = 10 : Kol = 2 : Rij = 10
-        Printen(inpTekst4.Tekst, FontGrote, Kol, Rij)
+        Rij = 10 : Kol = 2 : FontGrote = 10
+        Printen(inpTekst4.Tekst, Rij, Kol, FontGrote)
 
         Tekst = New String("-", LengteLijntje)
         Rij = 11 : Kol = 2 : FontGrote = 10
         Printen(Tekst, Rij, Kol, FontGrote)
 
-        FontGrote = 12 : Kol = 2 : Rij = 10
-        Printen(Header, FontGrote, Kol, Rij)
+        Rij = 12 : Kol = 2 : FontGrote = 10
+        Printen(Header, Rij, Kol, FontGrote)
 
         Tekst = New String("-", LengteLijntje)
         Rij = 13 : Kol = 2 : FontGrote = 10
