@@ -34,8 +34,6 @@ Public Class FrmAdressen
         btnTabel.Text = trimTaal("Tabel snelheid\Tableaux vitesse", Pedigree.Init.Taalcode)
         btnAdreslijst.Text = trimTaal("Afdruk adreslijst\Liste d'adresses", Pedigree.Init.Taalcode)
 
-        btnEinde.Text = trimTaal("Einde\Fin", Pedigree.Init.Taalcode)
-
         Taal(1) = trimTaal("Nummer\Numéro", Pedigree.Init.Taalcode)
         Taal(2) = trimTaal("Naam\Nom.", Pedigree.Init.Taalcode)
         Taal(3) = trimTaal("Straat + nr\Rue + no", Pedigree.Init.Taalcode)
@@ -52,7 +50,7 @@ Public Class FrmAdressen
         Taal(32) = trimTaal("Verwijderen\Delete", Pedigree.Init.Taalcode)
 
         InitPedigree.DthokbeheerHelp.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.TopicId)
-        InitPedigree.DthokbeheerHelp.SetHelpKeyword(Me, CStr(12))
+        InitPedigree.DthokbeheerHelp.SetHelpKeyword(Me, "12")
     End Sub
 
     Private Sub Init()
@@ -336,7 +334,7 @@ Public Class FrmAdressen
         Me.btnOpzoekNummer.Enabled = True
     End Sub
 
-    Private Sub FrmAdres_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmAdressen_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         MyBase.Dispose()
     End Sub
 
@@ -398,7 +396,7 @@ Public Class FrmAdressen
             Pedigree.Init.Printer.PrintAction = Printing.PrintAction.PrintToPreview
             Pedigree.Init.Printer.CurrentX = 0
             Pedigree.Init.Printer.CurrentY = 0
-            Pedigree.Init.Printer.Orientation = 1
+            Pedigree.Init.Printer.Orientation = Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.PrinterObjectConstants.vbPRORPortrait
         Else
             PDFDocument = New ceTe.DynamicPDF.Document
         End If
@@ -422,7 +420,7 @@ Public Class FrmAdressen
             Printen(tekst, 0, 0, 11, Dubbeldruk, "")
         Next
         ' A last line that filled the page has closed it already, with its own rule.
-        If LijnTeller <> 0 Or dt.Rows.Count = 0 Then Printen(New String(CChar("-"), LengteLijntje), 0, 0, 11, Dubbeldruk, "")
+        If LijnTeller <> 0 Or dt.Rows.Count = 0 Then Printen(New String("-"c, LengteLijntje), 0, 0, 11, Dubbeldruk, "")
         ' "@page" is the marker Printen turns into closing the current page.
         If LijnTeller <> 0 Then Printen("@page", 0, 0, 11, Dubbeldruk, "")
         If IetsGedrukt Then
@@ -506,7 +504,7 @@ Public Class FrmAdressen
                 Pedigree.Init.Printer.CurrentY = (Rij * VfontSize) - VfontSize
             End If
         Else
-            Pedigree.Init.Printer.Print(New String(CChar("-"), LengteLijntje))
+            Pedigree.Init.Printer.Print(New String("-"c, LengteLijntje))
             LijnTeller = 0
             Pedigree.Init.Printer.CurrentY = 0
             Pedigree.Init.Printer.NewPage()
@@ -564,7 +562,7 @@ Public Class FrmAdressen
             End If
         Else
 
-            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(New String(CChar("-"), LengteLijntje), kl, PdfRij + 7, 1000, 10, f, VfontSize))
+            MyPage.Elements.Add(New ceTe.DynamicPDF.PageElements.Label(New String("-"c, LengteLijntje), kl, PdfRij + 7, 1000, 10, f, VfontSize))
             PDFDocument.Pages.Add(MyPage)
             LijnTeller = 0
             PdfRij = 0
@@ -587,9 +585,9 @@ Public Class FrmAdressen
         Call Printen(Trim(Trim(Me.inpPostcode.Tekst) & " " & Me.inpGemeente.Tekst), 0, 0, 12, Dubbeldruk, "")
 
         Call Printen(Me.inpWgs1.Tekst & "/" & Me.inpWgs2.Tekst, 0, 0, 12, Dubbeldruk, "")
-        Call Printen(New String(CChar("-"), LengteLijntje), 0, 0, 11, Dubbeldruk, "")
+        Call Printen(New String("-"c, LengteLijntje), 0, 0, 11, Dubbeldruk, "")
         Call Printen(tekst, 0, 0, 11, Dubbeldruk, "")
-        Call Printen(New String(CChar("-"), LengteLijntje), 0, 0, 11, Dubbeldruk, "")
+        Call Printen(New String("-"c, LengteLijntje), 0, 0, 11, Dubbeldruk, "")
 
     End Sub
 

@@ -16,7 +16,6 @@ Public Class FrmLosplaatsen
         btnOpslaan.Text = trimTaal("Opslaan\Sauvgarder", Pedigree.Init.Taalcode)
         btnEinde.Text = trimTaal("Einde\Fin", Pedigree.Init.Taalcode)
         btnLijst.Text = trimTaal("Afdruk lijst\Impression Liste ", Pedigree.Init.Taalcode)
-        btnEinde.Text = trimTaal("Einde\Fin", Pedigree.Init.Taalcode)
         'zetten van de velden
         Taal(1) = trimTaal("Nummer\Numéro", Pedigree.Init.Taalcode)
         Taal(2) = trimTaal("Naam\Nom.", Pedigree.Init.Taalcode)
@@ -28,7 +27,7 @@ Public Class FrmLosplaatsen
         Taal(32) = trimTaal("Verwijderen\Delete", Pedigree.Init.Taalcode)
         'help
         DthokbeheerHelp.SetHelpNavigator(Me, HelpNavigator.TopicId)
-        DthokbeheerHelp.SetHelpKeyword(Me, CStr(13))
+        DthokbeheerHelp.SetHelpKeyword(Me, "13")
 
     End Sub
     Private Sub Init()
@@ -180,7 +179,6 @@ Public Class FrmLosplaatsen
 
     Private Sub btnVolgende_Click(sender As Object, e As EventArgs) Handles btnVolgende.Click
         Dim Query As String
-        Dim Rij As Integer = -1
 
         ' Browsing is by name. With an empty name this finds the first site alphabetically. When
         ' no later name exists, RecordNummer keeps its value and the current site is simply
@@ -196,7 +194,6 @@ Public Class FrmLosplaatsen
 
     Private Sub btnVorige_Click(sender As Object, e As EventArgs) Handles btnVorige.Click
         Dim Query As String
-        Dim Rij As Integer = -1
 
         ' With an empty name nothing can be smaller, so the form stays as it is.
         Query = "select top 1  recordnummer,naam from losplaats where naam<'" & inpNaam.Tekst.Replace("'", "''") & "'order by naam desc"
