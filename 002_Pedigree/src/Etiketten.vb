@@ -27,7 +27,7 @@ Module Etiketten
 
     Public Sub EtikDruk(ByVal EtikLijn() As String, ByVal Soort As Integer, ByVal vFontsize As Double())
         Dim Tel As Integer
-        Dim NewY As Integer
+        Dim Kolom As Integer
         Dim NewX As Integer
         Dim y As Double
         Dim Plaats As Integer
@@ -53,14 +53,14 @@ Module Etiketten
         y = Bovenkant + Int(CDbl(Plaats - 1) / CDbl(Banen)) * SprongHoogte
         ' With Banen 2, position 5 is row 2 (y = 10 + 2*33.9 = 77.8 mm), column 0. Position 6
         ' wraps from -1 to column 1, x = 105.
-        NewY = Plaats Mod Banen - 1
-        If NewY < 0 Then NewY = Banen - 1
-        NewX = NewY * SprongLinkerkant
+        Kolom = Plaats Mod Banen - 1
+        If Kolom < 0 Then Kolom = Banen - 1
+        NewX = Kolom * SprongLinkerkant
 
         Printer.CurrentY = CSng(y)
         For Tel = 1 To EtikAantalLijnen
             If vFontsize(Tel) = 0 Then vFontsize(Tel) = Fontsize
-            Printer.CurrentX = CSng(NewX)
+            Printer.CurrentX = NewX
             Printer.FontSize = CSng(vFontsize(Tel))
             ' Padding then cutting fixes every line at LengteLijn characters and truncates longer
             ' text. The caller's lines are cleared afterwards.
@@ -127,7 +127,7 @@ Module Etiketten
                 Printer.Height = 13200
                 EtikAantalLijnen = 5
         End Select
-        Printer.CurrentY = CSng(Bovenkant)
+        Printer.CurrentY = Bovenkant
         Printer.CurrentX = 0
         Etikteller = 0
         EtikResetVar = True
@@ -135,7 +135,7 @@ Module Etiketten
     Public Sub EtikInitEinde()
         ' Does nothing unless EtikInitBegin ran since the last call.
         If EtikResetVar = True Then
-            Printer.FontSize = CSng(OldFontSize)
+            Printer.FontSize = OldFontSize
             Printer.FontBold = OldFontBold
             Printer.FontName = OldFont
             Printer.ScaleMode = CShort(OldScaleMode)

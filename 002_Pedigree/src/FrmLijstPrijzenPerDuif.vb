@@ -24,7 +24,7 @@ Public Class FrmLijstPrijzenPerDuif
     Dim PDFDocument As ceTe.DynamicPDF.Document
     #End Region
 
-    Private Sub FrmGetPrijzen_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmLijstPrijzenPerDuif_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Taalzetter()
         OpzoekenDuiven()
     End Sub
@@ -140,7 +140,7 @@ Public Class FrmLijstPrijzenPerDuif
         Dim LicentieNaam As String
         Dim LicentieGemeente As String
         Dim ISODuif As String = ""
-        Dim Vogel As String
+        Dim Land As String
 
 
         Me.Cursor = Cursors.WaitCursor
@@ -155,12 +155,12 @@ Public Class FrmLijstPrijzenPerDuif
                 LicentieNationaalNummer = InitPedigree.LicentieNationaalNummer
                 LicentieNaam = InitPedigree.LicentieNaam
                 LicentieGemeente = InitPedigree.LicentieGemeente
-                Vogel = Dt.FnLRC(vtafel.Rows(0)("landcode").ToString.Trim, 2, "L")
+                Land = Dt.FnLRC(vtafel.Rows(0)("landcode").ToString.Trim, 2, "L")
                 ISODuif = Dt.FnLRC(vtafel.Rows(0)("ringnummer").ToString.Trim, 15, "R")
-                If Vogel.Trim = "" Then Vogel = "BE"
+                If Land.Trim = "" Then Land = "BE"
                 ' An empty country code falls back to BE here too, so the heading matches the
                 ' combo box text.
-                ISODuif = Dt.FnLRC(Vogel & "-" & ISODuif.Trim, 13, "L")
+                ISODuif = Dt.FnLRC(Land & "-" & ISODuif.Trim, 13, "L")
 
                 Diploma = InitPedigree.trimTaal("Prijzen\Prix", Init.Taalcode) & " :  " & ISODuif.Trim & "   " & LicentieNationaalNummer & " " & LicentieNaam.Trim & " " & LicentieGemeente.Trim
                 PrintenNieuw(Diploma, 1, 1, 13, True)
@@ -181,7 +181,7 @@ Public Class FrmLijstPrijzenPerDuif
             Lokaal = Dt.FnLRC(vtafel.Rows(n)("lokaal").ToString.Trim, 20, "L")
             categorienummer = Dt.FnLRC(vtafel.Rows(n)("categorienummer").ToString.Trim, 2, "R")
             soort = Dt.FnLRC(vtafel.Rows(n)("soort").ToString.Trim, 14, "R")
-            categoriecode = vtafel.Rows(n)("categoriecode".Trim).ToString.Trim
+            categoriecode = vtafel.Rows(n)("categoriecode").ToString.Trim
             Aantal = Dt.FnLRC(vtafel.Rows(n)("aantal").ToString.Trim, 5, "R")
             ingekorfd = Dt.FnLRC(vtafel.Rows(n)("ingekorfd").ToString.Trim, 5, "R")
             afgegeven = Dt.FnLRC(vtafel.Rows(n)("afgegeven").ToString.Trim, 3, "R")
@@ -292,16 +292,16 @@ Public Class FrmLijstPrijzenPerDuif
                       Optional ByRef FontNaam As String = "")
 
 
-        Dim PDfFuent As ceTe.DynamicPDF.Font
+        Dim PDFFont As ceTe.DynamicPDF.Font
 
         If vBold Then
             ' A fixed-width Courier font is needed so the columns padded with FnLRC line up.
-            PDfFuent = ceTe.DynamicPDF.Font.CourierBold
+            PDFFont = ceTe.DynamicPDF.Font.CourierBold
         Else
-            PDfFuent = ceTe.DynamicPDF.Font.Courier
+            PDFFont = ceTe.DynamicPDF.Font.Courier
         End If
 
-        Dim PDFLabel As New ceTe.DynamicPDF.PageElements.Label(vTekst, vKol, vRij, 1000, 10, PDfFuent, VfontSize)
+        Dim PDFLabel As New ceTe.DynamicPDF.PageElements.Label(vTekst, vKol, vRij, 1000, 10, PDFFont, VfontSize)
         MyPage.Elements.Add(PDFLabel)
     End Sub
     Private Sub PaginaNieuw(ByVal vOrient As Short)

@@ -291,7 +291,7 @@ Public Class FrmLijsten : Inherits System.Windows.Forms.Form
   Private Sub FrmLijsten_Activated(sender As Object, e As EventArgs) Handles Me.Activated
     AutoNummering()
   End Sub
-  Private Sub frmViewGrid_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+  Private Sub FrmLijsten_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
     ' A form shown with ShowDialog is not disposed on close, so it is disposed here and cannot be
     ' shown again.
     Me.Dispose()

@@ -101,7 +101,7 @@ Public Class FrmOpzoeken
 
     End Sub
 
-    Private Sub FrmGridOpzoek_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmOpzoeken_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Dispose()
 
@@ -116,13 +116,12 @@ Public Class FrmOpzoeken
 
     Private Sub dg_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dg.KeyDown
 
-        ' 27 is Escape and 35 is End.
-        If e.KeyValue = 27 Or e.KeyValue = 35 Then
+        If e.KeyValue = Keys.Escape Or e.KeyValue = Keys.End Then
             Geselecteerd = -1
             Close()
         End If
 
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             dg_Click(Nothing, Nothing)
         End If
 
