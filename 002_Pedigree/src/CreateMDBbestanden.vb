@@ -1030,7 +1030,6 @@ Module CreateMDBbestanden
         ' Pat and "hulp.mdb" are joined without a separator, so Pat has to end with one for the
         ' file to land inside that folder.
         Dim TempFile As String = Pat & "hulp.mdb"
-        Dim BackupFile As String = vBestand
 
         ' CompactDatabase does not write over an existing destination, so a temporary file left
         ' from an earlier run is removed first.
@@ -1042,7 +1041,7 @@ Module CreateMDBbestanden
         lEngine = New JRO.JetEngine
 
         'Kopieren/comprimeren
-        Conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BackupFile
+        Conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & vBestand
         ' Engine Type=5 writes the compacted copy in the Jet 4.0 format.
         NewConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TempFile & ";Jet OLEDB:Engine Type=5"
         ' Compacting needs the source file closed by every other connection. If this call fails,
@@ -1051,12 +1050,12 @@ Module CreateMDBbestanden
 
         lEngine = Nothing
 
-        If System.IO.File.Exists(BackupFile) Then
+        If System.IO.File.Exists(vBestand) Then
 
             ' The original is removed before the rename. If Rename then fails, the compacted data
             ' exists only in the temporary file.
-            Kill(BackupFile)       '   Verwijderen origineel db-bestand
-            Rename(TempFile, BackupFile)
+            Kill(vBestand)       '   Verwijderen origineel db-bestand
+            Rename(TempFile, vBestand)
 
         End If
 

@@ -191,8 +191,8 @@ Public Class FrmExportImportDuiven
         Dim tblVerantwoordelijke As New DataTable
         Dim tblDuiven As New DataTable
         Dim dt As New DataTable
-        Dim VanDuif As Integer = 0
-        Dim TotDuif As Integer = 0
+        Dim AantalGelezen As Integer = 0
+        Dim AantalToegevoegd As Integer = 0
         Dim Ringnummer As String = ""
         Dim Naam As String = ""
         Dim sSQL As String = "Select ringnummer from duiven"
@@ -233,9 +233,9 @@ Public Class FrmExportImportDuiven
             Me.Cursor = Cursors.WaitCursor
             For D As Integer = 0 To tblDuiven.Rows.Count - 1
                 Dim Ring As String = tblDuiven.Rows(D).Item("ringnummer").ToString.Trim
-                ' VanDuif counts every pigeon in the file, while TotDuif counts only the inserted
+                ' AantalGelezen counts every pigeon in the file, while AantalToegevoegd counts only the inserted
                 ' ones. For example, the report can read "3 van de 5".
-                VanDuif += 1
+                AantalGelezen += 1
                 ' Quotes are doubled so that the ring number stays inside the DataTable filter's
                 ' string literal.
                 Dim ar() As DataRow = dt.Select("ringnummer='" & Ring.Replace("'", "''") & "'")
@@ -292,20 +292,20 @@ Public Class FrmExportImportDuiven
                     sSQL &= "'nothing'"
                     sSQL &= ")"
                     Init.RunQuery(InitPedigree.DataBestand, sSQL, False, Nothing)
-                    TotDuif += 1
+                    AantalToegevoegd += 1
                 End If
             Next
 
             ' Only when at least one pigeon was added is the bird named in the sender block marked
             ' as in the loft. For a full export that ring number is "ALL".
-            If TotDuif > 0 Then
+            If AantalToegevoegd > 0 Then
                 sSQL = "update duiven set ophok=TRUE where ringnummer='" & Ringnummer.Replace("'", "''") & "'"
                 Init.RunQuery(InitPedigree.DataBestand, sSQL, False, Nothing)
             End If
 
             Me.Cursor = Cursors.Default
 
-            txt = TotDuif.ToString.Trim & " " & InitPedigree.trimTaal("van de\des", "") & " " & VanDuif.ToString.Trim & " "
+            txt = AantalToegevoegd.ToString.Trim & " " & InitPedigree.trimTaal("van de\des", "") & " " & AantalGelezen.ToString.Trim & " "
             txt &= InitPedigree.trimTaal("duiven opgenomen.\pigeons enregistrés.", "")
             MsgBox(txt)
         End If

@@ -577,7 +577,7 @@ Public Class FrmParamet
         vBox.Items.Add("Nothing")
     End Sub
 
-    Private Sub cboSheetBackColor_DrawItem(sender As Object, e As DrawItemEventArgs) Handles cmbboxkleurVrouwelijk.DrawItem, cmbBoxkleurMannelijk.DrawItem
+    Private Sub cmbBoxkleur_DrawItem(sender As Object, e As DrawItemEventArgs) Handles cmbboxkleurVrouwelijk.DrawItem, cmbBoxkleurMannelijk.DrawItem
         Dim _index As Integer = e.Index
 
         If _index > -1 Then
@@ -586,17 +586,17 @@ Public Class FrmParamet
             If sender.Items(e.Index).ToString.ToUpper.Equals("NOTHING") = False Then
 
                 Dim _itemText As String = sender.Items(e.Index).ToString      'Text to display as the combobox Item
-                Dim _foreColor As Color = Color.FromName(_itemText)      'Grab Font color for the text displayed from its name
-                Dim _backColor As Color = GetContrastingColor(_foreColor)   'Grab Background color for this Item from its name
+                Dim _itemColor As Color = Color.FromName(_itemText)      'Grab the Item's color from its name
+                Dim _textColor As Color = GetContrastingColor(_itemColor)   'Grab a contrasting color for the text
 
                 With e.Graphics
                     'First paint the background with the appropriate color based upon the Item
-                    Using b As New SolidBrush(_foreColor)
+                    Using b As New SolidBrush(_itemColor)
                         .FillRectangle(b, e.Bounds)
                     End Using
 
                     'Now draw the text in the contrasting forecolor
-                    Using b As New SolidBrush(_backColor)
+                    Using b As New SolidBrush(_textColor)
                         .DrawString(CStr(sender.Items(e.Index)), CType(sender.Font, Font), b, e.Bounds.X, e.Bounds.Y)
                     End Using
 
