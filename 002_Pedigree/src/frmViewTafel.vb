@@ -11,7 +11,7 @@ Public Class FrmViewTafel
         dg.DataSource = vTafel
         Tafel = vTafel
         ' Str puts a leading space before a non-negative number, e.g. Str(12) gives " 12".
-        Me.Text = Versie & vTafel.TableName & "      Records : " & Str((vTafel.Rows.Count))
+        Me.Text = Versie & vTafel.TableName & "      Records : " & Str(vTafel.Rows.Count)
         Me.ShowDialog()
     End Sub
 
@@ -23,23 +23,21 @@ Public Class FrmViewTafel
         ' The file and the table are created only when missing. A later click appends the rows
         ' again to the same table.
         SaveDataTableToMdb(Tafel, "c:\a\test.mdb", "Tafel")
-        Return
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         DataTableToXmlBasic.WriteDataTableToXml(Tafel, "c:\a\test.xml", False)
-        Return
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Dim jsonData = DataTableToJson_Newtonsoft.DataTableToJson(Tafel, False)
+        DataTableToJson_Newtonsoft.DataTableToJson(Tafel, False)
 
     End Sub
 
 End Class
 Friend Module AccessWriter
 
-    ' --- 1) (Optioneel) lege MDB maken op schijf (DDL) via ADOX ---
+    ' --- (Optioneel) lege MDB maken op schijf (DDL) via ADOX ---
     ' Ondersteunt standaard Jet (Access 2000/2003 .mdb). Voor .accdb wordt ACE als terugval gebruikt.
     Private Sub CreateEmptyMdb(mdbPath As String)
         ' Vereist COM reference: "Microsoft ADO Ext. for DDL and Security (ADOX)"
@@ -72,7 +70,7 @@ Friend Module AccessWriter
         End Try
     End Sub
 
-    ' --- 2) Hulp: bouw CREATE TABLE op basis van de DataTable-kolommen ---
+    ' --- Hulp: bouw CREATE TABLE op basis van de DataTable-kolommen ---
     Private Function BuildCreateTableSql(tableName As String, dt As DataTable) As String
         Dim sb As New StringBuilder()
         ' SanitizeName turns "[" and "]" into "_", so a name cannot close the bracket early. For
@@ -92,7 +90,7 @@ Friend Module AccessWriter
         Return sb.ToString()
     End Function
 
-    ' --- 3) Hulp: bouw INSERT statement met parameters (@p1, @p2, ...) ---
+    ' --- Hulp: bouw INSERT statement met parameters (@p1, @p2, ...) ---
     Private Function BuildInsertSql(tableName As String, dt As DataTable) As String
         ' Parameter names come from the same sanitized names, in column order.
         Dim colNames = dt.Columns.Cast(Of DataColumn)().Select(Function(c) "[" & SanitizeName(c.ColumnName) & "]").ToArray()
@@ -102,7 +100,7 @@ Friend Module AccessWriter
         Return $"INSERT INTO [{SanitizeName(tableName)}] ({colList}) VALUES ({paramList})"
     End Function
 
-    ' --- 4) Hulp: controleer of tabel al bestaat ---
+    ' --- Hulp: controleer of tabel al bestaat ---
     Private Function TableExists(conn As OleDbConnection, tableName As String) As Boolean
         ' The restrictions are catalog, schema, table name and table type. Only user tables of
         ' type "TABLE" count.
@@ -110,7 +108,7 @@ Friend Module AccessWriter
         Return schema.Rows.Count > 0
     End Function
 
-    ' --- 5) Bepaal juiste OleDb connection string (Jet vs ACE) ---
+    ' --- Bepaal juiste OleDb connection string (Jet vs ACE) ---
     Private Function GetOleDbConnectionString(mdbPath As String) As String
         ' Probeer Jet 4.0 voor .mdb ; voor .accdb zou je ACE moeten gebruiken
         ' Hier tonen we: eerst Jet; als dat faalt, ACE.
@@ -132,7 +130,7 @@ Friend Module AccessWriter
         End Try
     End Function
 
-    ' --- 6) Eenvoudige type-mapping naar Access DDL-type ---
+    ' --- Eenvoudige type-mapping naar Access DDL-type ---
     Private Function MapAccessTypeDefinition(col As DataColumn) As String
         Select Case col.DataType
             ' Jet DDL INTEGER is 32-bit, so both Short and Integer fit.
@@ -166,7 +164,7 @@ Friend Module AccessWriter
     End Function
 
 
-    ' --- 7) Eenvoudige parameter-type mapping voor OleDbParameters ---
+    ' --- Eenvoudige parameter-type mapping voor OleDbParameters ---
     Private Function MapOleDbType(t As System.Type) As OleDbType
         Select Case t
             Case GetType(Integer), GetType(Short)
@@ -187,7 +185,7 @@ Friend Module AccessWriter
         End Select
     End Function
 
-    ' --- 8) Naam sanitiseren (tabel/kolomnamen) ---
+    ' --- Naam sanitiseren (tabel/kolomnamen) ---
     Private Function SanitizeName(name As String) As String
         ' Different names can end up the same: "a.b" and "a/b" both become "a_b".
         If String.IsNullOrEmpty(name) Then Return "Unnamed"
@@ -278,7 +276,7 @@ Friend Module AccessWriter
                                     val = dt0
                                 ElseIf col.DataType Is GetType(Boolean) Then
                                     ' Access stockt Boolean als -1 (True) of 0 (False)
-                                    val = (CBool(val))
+                                    val = CBool(val)
                                 End If
                             End If
 
