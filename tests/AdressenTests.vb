@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Pedigree
 Imports Pedigree.Init
 
-''' <summary>Step D: addresses, release sites, speeds, the distance list, labels and the list form.</summary>
+''' <summary>Addresses, release sites, speeds, the distance list, labels and the list form.</summary>
 Public Class AdressenTests
     Implements IDisposable
 

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Pedigree.Init
 
-''' <summary>Step B: the program's data and label code on the Jet and printer stand-ins.</summary>
+''' <summary>The program's data and label code on the Jet and printer stand-ins.</summary>
 Public Class DataTests
     Implements IDisposable
 

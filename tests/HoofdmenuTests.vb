@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Step C: the start and the main window.</summary>
+''' <summary>The start and the main window.</summary>
 Public Class HoofdmenuTests
 
     <Fact>

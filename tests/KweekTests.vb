@@ -2,8 +2,8 @@ Imports System.IO
 Imports Pedigree
 
 ''' <summary>
-''' Step E: breeding (FrmKweek), the pedigree prints and XML (FrmAfdrukPediPal) and the prizes per
-''' pigeon (FrmLijstPrijzenPerDuif). The races have no entry screen: they are filled through SQL.
+''' Breeding (FrmKweek), the pedigree prints and XML (FrmAfdrukPediPal) and the prizes per pigeon
+''' (FrmLijstPrijzenPerDuif). The races have no entry screen: they are filled through SQL.
 ''' </summary>
 Public Class KweekTests
 
