@@ -502,8 +502,6 @@ NextI:
         btnOpzoekNummer.Enabled = False
     End Sub
     Private Sub btnWijzigen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWijzigen.Click
-        Dim _SelectCmd As String
-        Dim dt As DataTable
         bolOpzoek = False
         ' Editing needs a record shown in the form.
         If inpNummer.Tekst.Trim = "" Then Exit Sub
@@ -534,8 +532,6 @@ NextI:
         End If
     End Sub
     Private Sub btnOpslaan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpslaan.Click
-        Dim _cmd As String
-        Dim dt As DataTable
 
         SchrijfKweek(RecordNummer)
         bolCreatie = False

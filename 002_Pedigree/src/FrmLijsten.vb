@@ -312,7 +312,6 @@ Public Class FrmLijsten : Inherits System.Windows.Forms.Form
 
   Private Sub btnFilterOK_Click(sender As Object, e As EventArgs) Handles btnFilterOK.Click
     Dim Veldnaam As String
-    Dim Sorterenop As String
     Dim tblBegin As String
     Dim tblEinde As String
 
